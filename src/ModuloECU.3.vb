@@ -13,17 +13,12 @@ Module ModuloECU
     ''' They must be set before those functions run.
     ''' </summary>
     Public strEstoqueAnteriorVersao, strSumEntVersao As String
-    Public myConexaoF As FbConnection
-    Public objAdaptadorF As FbDataAdapter
 
-    Public dSetItem, dSetUmItem As DataSet
     ''' <summary>
     ''' GetDadosItem writes indexes 0 to 5, so this array must be allocated with at least six
     ''' elements first. dSetUmItem must also be created before that call.
     ''' </summary>
-    Public arrUmItem() As String
 
-    Public dSetEstoqueAtual, dSetEstoqueTotal, dSetSumES_SaldoAnt_Item, dSetEstoqueAnterior As DataSet
     ''' <summary>
     ''' decSaldoAnterior and dteDiaAnterior are the values InsertDiaSaldo_SaldoAnterior writes, so
     ''' set them before calling it.

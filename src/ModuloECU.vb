@@ -99,12 +99,12 @@ Partial Module ModuloECU
 	''' These connections and adapters are shared by every screen through this module, so opening or
 	''' closing one affects all users of it.
 	''' </summary>
-	Public myConexaoEstoque As New OleDbConnection
-	Public myConexaoMain As New OleDbConnection
+	Public myConexaoEstoque As OleDbConnection
+	Public myConexaoMain As OleDbConnection
 	Public myConexaoF As New FbConnection
-	Public objAdaptadorA As New OleDbDataAdapter
+	Public objAdaptadorA As OleDbDataAdapter
 	Public objAdaptadorF As New FbDataAdapter
-	Public objAdaptador As New OleDbDataAdapter
+	Public objAdaptador As OleDbDataAdapter
 	Public dSetLivro As New DataSet
 	Public dSetLivroMes As New DataSet
 	Public dSetLivroAnterior As New DataSet
@@ -461,4 +461,64 @@ Partial Module ModuloECU
 		End If
 		Return True
 	End Function
+
+	Public Enum ET
+		VAZIO = 0
+		ENTRADA = 1
+		SAIDA = 2
+	End Enum
+
+	Public Enum Enum_TipoMov
+		UnidadesSaida = 3
+	End Enum
+
+	Public Enum enumTypeOperacao
+		op_en_cupom = 2
+	End Enum
+
+	Public Sub Write_configTXT()
+		' ReDim(8) gives nine lines. The prnPrinter line has no matching case in the reader, so it
+		' is skipped on load.
+		ReDim arrConfig(8)
+		arrConfig.SetValue("ServerAddress = " + strEnderecoServer, 0)
+		arrConfig.SetValue("MinMax = " + strMinMax, 1)
+		arrConfig.SetValue("wSize = " + wSize.ToString, 2)
+		arrConfig.SetValue("hSize = " + hSize.ToString, 3)
+		arrConfig.SetValue("xOrigem = " + xOrigem.ToString, 4)
+		arrConfig.SetValue("yOrigem = " + yOrigem.ToString, 5)
+		arrConfig.SetValue("prnPrinter = " + prnPrinter, 6)
+		arrConfig.SetValue("Tamanho da Fonte = " + prnFonte.ToString, 7)
+		arrConfig.SetValue("Largura do Papel = " + prnLarguraPapel.ToString, 8)
+
+		Dim strConfigPath As String = Application.StartupPath + "\" + strConfigFile
+		File.WriteAllLines(strConfigPath, arrConfig)
+	End Sub
+
+	''' <summary>
+	''' Trial gate: a valid serial allows every operation; without one each operation is counted in
+	''' line 2 of tecuth.dll, and past cliquesPermitidos it shows MsgCorrompido and refuses.
+	''' </summary>
+	Public Function Verificar_PermitirOperacao(ByVal operacao As enumTypeOperacao) As Boolean
+		If serialValido Then Return True
+		Dim path As String = System.IO.Path.GetFullPath(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)) & "\tecuth.dll"
+		Dim nCliques As Integer = cliquesPermitidos + 1
+		Try
+			Dim linhas() As String = File.ReadAllLines(path, System.Text.Encoding.Default)
+			Integer.TryParse(DescriptografarNumero(linhas(1)), nCliques)
+			If nCliques <= cliquesPermitidos Then
+				nCliques += 1
+				linhas(1) = CriptografarNumero(nCliques.ToString)
+				File.WriteAllLines(path, linhas, System.Text.Encoding.Default)
+			End If
+		Catch ex As Exception
+			nCliques = cliquesPermitidos + 1
+		End Try
+		strCliquesPermitidos = nCliques.ToString
+		If nCliques > cliquesPermitidos Then
+			MsgBox(MsgCorrompido, MsgBoxStyle.Information, "Aviso...")
+			Return False
+		End If
+		Return True
+	End Function
+
 End Module

@@ -206,7 +206,7 @@ Public Class frm_Main2
 
         ' Cleared first so a value left from an earlier check does not carry over into this start.
         serialValido = False
-        Call ValidarSerial_SemLimite() 'confere se o serial foi validado no modulo ECU
+        Call ValidarSerialECU() 'confere se o serial foi validado no modulo ECU
 
         lblNomeEmpresa.Text = strNomeEmpresa
 
@@ -369,7 +369,7 @@ Public Class frm_Main2
         resulad = VerificarTECUTHdll()
 
         serialValido = False
-        Call ValidarSerialECU_Anual() 'confere se o serial foi validado no modulo ECU
+        Call ValidarSerialECU() 'confere se o serial foi validado no modulo ECU
 
         lblNomeEmpresa.Text = strNomeEmpresa
 
@@ -1561,23 +1561,6 @@ Public Class frm_Main2
         Next
     End Sub
 
-    Private Sub Write_configTXT_noModulo()
-        ' ReDim(8) gives nine lines. The prnPrinter line has no matching case in the reader, so it
-        ' is skipped on load.
-        ReDim arrConfig(8)
-        arrConfig.SetValue("ServerAddress = " + strEnderecoServer, 0)
-        arrConfig.SetValue("MinMax = " + strMinMax, 1)
-        arrConfig.SetValue("wSize = " + wSize.ToString, 2)
-        arrConfig.SetValue("hSize = " + hSize.ToString, 3)
-        arrConfig.SetValue("xOrigem = " + xOrigem.ToString, 4)
-        arrConfig.SetValue("yOrigem = " + yOrigem.ToString, 5)
-        arrConfig.SetValue("prnPrinter = " + prnPrinter, 6)
-        arrConfig.SetValue("Tamanho da Fonte = " + prnFonte.ToString, 7)
-        arrConfig.SetValue("Largura do Papel = " + prnLarguraPapel.ToString, 8)
-
-        Dim strConfigPath As String = Application.StartupPath + "\" + strConfigFile
-        File.WriteAllLines(strConfigPath, arrConfig)
-    End Sub
 
     Private Sub frm_Main2_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         ' Resize events during designer setup are not written to the config file.

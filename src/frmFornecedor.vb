@@ -1,0 +1,3 @@
+Public Class frmFornecedor
+    Inherits System.Windows.Forms.Form
+End Class

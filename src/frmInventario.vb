@@ -1,0 +1,3 @@
+Public Class frmInventario
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmLicenca
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,4 @@
+Public Class frmRelatorio5
+    Inherits System.Windows.Forms.Form
+    Friend tstVendas As New ToolStripButton
+End Class

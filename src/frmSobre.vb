@@ -1,0 +1,3 @@
+Public Class frmSobre
+    Inherits System.Windows.Forms.Form
+End Class
