@@ -4,5 +4,5 @@ set -euo pipefail
 cd "$(dirname "$0")/.."
 dotnet build tests/EstoqueCupom.Tests -nologo -v q
 cd tests/EstoqueCupom.Tests/bin/Debug
-export MONO_IOMAP=all LANG=pt_BR.UTF-8 FIREBIRD_LOCK="$(mktemp -d)"
+export MONO_IOMAP=all LANG=pt_BR.UTF-8 FIREBIRD_LOCK="$(mktemp -d)" XDG_CONFIG_HOME="$(mktemp -d)"
 xvfb-run -a mono xunit.console.exe EstoqueCupom.Tests.dll -parallel none -noshadow
