@@ -50,6 +50,7 @@ Public Module Ambiente
         Do
             Thread.Sleep(100)
             Try
+                vistos.RemoveWhere(Function(x) x.IsDisposed OrElse Not x.Visible)
                 For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                     If Not f.Modal OrElse Not f.Visible OrElse vistos.Contains(f) Then Continue For
                     vistos.Add(f)
