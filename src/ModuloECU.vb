@@ -504,7 +504,7 @@ Partial Module ModuloECU
 		Dim nCliques As Integer = cliquesPermitidos + 1
 		Try
 			Dim linhas() As String = File.ReadAllLines(path, System.Text.Encoding.Default)
-			Integer.TryParse(DescriptografarNumero(linhas(1)), nCliques)
+			If Not Integer.TryParse(DescriptografarNumero(linhas(1)), nCliques) Then nCliques = cliquesPermitidos + 1
 			If nCliques <= cliquesPermitidos Then
 				nCliques += 1
 				linhas(1) = CriptografarNumero(nCliques.ToString)

@@ -1,3 +1,12 @@
+Option Compare Text
+
+''' <summary>
+''' Ajuda > Licença: the licence terms.
+''' </summary>
 Public Class frmLicenca
-    Inherits System.Windows.Forms.Form
+
+    Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
+        Me.Close()
+    End Sub
+
 End Class
