@@ -821,11 +821,13 @@ Public Class frm_Main2
         ' the install folder.
         nomeDestino = CriarNomeBackup("estoque") 'nome corrente do Backup
         nomeDestino = nomeDestino & ".FDB"
-        pathFonte = Application.StartupPath & "\estoque.FDB"
-        pathDestino = Application.StartupPath & "\Backup" ' pasta padrão 'Backup'
-        pathDestino = pathDestino & "\" & nomeDestino
+        pathFonte = Path.Combine(Application.StartupPath, "estoque.fdb")
+        pathDestino = Path.Combine(Application.StartupPath, "Backup") ' pasta padrão 'Backup'
+        pathDestino = Path.Combine(pathDestino, nomeDestino)
         Try
-            My.Computer.FileSystem.CopyFile(pathFonte, pathDestino, FileIO.UIOption.OnlyErrorDialogs, FileIO.UICancelOption.DoNothing)
+            ' The pooled embedded connections keep the file attached; they let go of it before the copy.
+            FbConnection.ClearAllPools()
+            My.Computer.FileSystem.CopyFile(pathFonte, pathDestino)
         Catch ex As Exception
             MsgBox("Erro ao copiar banco de dados. O sistema retornou:" + vbCrLf + ex.Message)
             Exit Sub
@@ -998,8 +1000,8 @@ Public Class frm_Main2
         Dim pathDestino As String = ""
 
         Try
-            If My.Computer.FileSystem.DirectoryExists(Application.StartupPath + "\Backup") Then
-                pwBk = Application.StartupPath + "\Backup"
+            If My.Computer.FileSystem.DirectoryExists(Path.Combine(Application.StartupPath, "Backup")) Then
+                pwBk = Path.Combine(Application.StartupPath, "Backup")
             Else
                 pwBk = Application.StartupPath
             End If
@@ -1041,10 +1043,12 @@ Public Class frm_Main2
             End If
         Loop
 
-        pathDestino = Application.StartupPath & "\estoque.fdb"
+        pathDestino = Path.Combine(Application.StartupPath, "estoque.fdb")
 
         Try
-            ' Overwrites estoque.fdb in the install folder with the chosen file.
+            ' Overwrites estoque.fdb in the install folder with the chosen file, once the pooled
+            ' embedded connections have let go of it.
+            FbConnection.ClearAllPools()
             My.Computer.FileSystem.CopyFile(pathFonte, pathDestino, True)
         Catch ex As Exception
             MsgBox("Usuário sem permissão para efetuar procedimento." + vbCrLf + "O sistema retornou: -RestaurarBancoDeDados- " + ex.Message, vbInformation, "ERRO...")
