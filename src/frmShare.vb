@@ -14,6 +14,14 @@ Public Class frmShare
             "Para ativar o programa, veja no menu Serial/Obter Serial como proceder."
     End Sub
 
+    ''' <summary>
+    ''' Disposed on closing, as frmRede and frmServerClient are, so the next start gets a fresh
+    ''' notice: Mono fails (X error) when the same closed instance is shown with ShowDialog again.
+    ''' </summary>
+    Private Sub frmShare_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        Me.Dispose()
+    End Sub
+
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
         Me.Close()
     End Sub

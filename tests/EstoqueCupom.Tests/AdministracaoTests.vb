@@ -64,9 +64,9 @@ Public Class AdministracaoTests
         Principal.Location = New Point(33, 44)
         Principal.Size = New Size(800, 600)
         GetType(Form).GetMethod("OnResizeEnd", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Principal, {EventArgs.Empty})
-        Global.EstoqueCupom.My.MyProject.Forms.frm_Main2 = Nothing
-        Principal.Show()
-        Application.DoEvents()
+        Principal.Location = New Point(0, 0)
+        Principal.Size = New Size(700, 500)
+        GetType(frm_Main2).GetMethod("frm_Main_Load", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Principal, {Principal, EventArgs.Empty})
         Assert.Equal(New Point(33, 44), Principal.Location)
         Assert.Equal(New Size(800, 600), Principal.Size)
     End Sub
