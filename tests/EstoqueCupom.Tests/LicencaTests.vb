@@ -43,17 +43,19 @@ Public Class LicencaTests
         IniciarPrograma()
         Global.EstoqueCupom.My.MyProject.Forms.frm_Main2.tstNovoCupomS.PerformClick()
         Dim cupom As frmCupom = Application.OpenForms.OfType(Of frmCupom)().First()
+        Dim salvarItem As Reflection.MethodInfo = GetType(frmCupom).GetMethod("btnSalvar_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
 
         GravarContadorLicenca(CriptografarNumero("200"))
-        cupom.btnSalvar.PerformClick()
+        salvarItem.Invoke(cupom, {cupom.btnSalvar, EventArgs.Empty})
         Assert.Equal({"Aviso...: " & MsgCorrompido}, Mensagens)
         Assert.Equal(0, dSet_CupomInput.Tables(0).Rows.Count)
 
         Mensagens.Clear()
         GravarContadorLicenca(CriptografarNumero("10"))
-        cupom.btnSalvar.PerformClick()
+        salvarItem.Invoke(cupom, {cupom.btnSalvar, EventArgs.Empty})
         Assert.Equal("11", LerContadorLicenca())
         Assert.DoesNotContain("Aviso...: " & MsgCorrompido, Mensagens)
+        Assert.Contains("Erro...: Total do item inválido. Corrija por favor.", Mensagens)
         cupom.Close()
     End Sub
 
