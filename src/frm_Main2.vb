@@ -825,8 +825,6 @@ Public Class frm_Main2
         pathDestino = Path.Combine(Application.StartupPath, "Backup") ' pasta padrão 'Backup'
         pathDestino = Path.Combine(pathDestino, nomeDestino)
         Try
-            ' The pooled embedded connections keep the file attached; they let go of it before the copy.
-            FbConnection.ClearAllPools()
             My.Computer.FileSystem.CopyFile(pathFonte, pathDestino)
         Catch ex As Exception
             MsgBox("Erro ao copiar banco de dados. O sistema retornou:" + vbCrLf + ex.Message)
@@ -1046,9 +1044,7 @@ Public Class frm_Main2
         pathDestino = Path.Combine(Application.StartupPath, "estoque.fdb")
 
         Try
-            ' Overwrites estoque.fdb in the install folder with the chosen file, once the pooled
-            ' embedded connections have let go of it.
-            FbConnection.ClearAllPools()
+            ' Overwrites estoque.fdb in the install folder with the chosen file.
             My.Computer.FileSystem.CopyFile(pathFonte, pathDestino, True)
         Catch ex As Exception
             MsgBox("Usuário sem permissão para efetuar procedimento." + vbCrLf + "O sistema retornou: -RestaurarBancoDeDados- " + ex.Message, vbInformation, "ERRO...")
