@@ -52,7 +52,7 @@ Public Class frmSenhaMaster3
         cmbNivel.SelectedIndex = 1
 
         ' combo Novo Nível >>>
-        cmbNovoNivel.DataSource = arrNivel
+        cmbNovoNivel.DataSource = arrNivel.Clone()
         cmbNovoNivel.SelectedIndex = 1
 
         '______________________
