@@ -66,11 +66,21 @@ Public Class SenhasTests
         Return Verificar_ExisteSenha(CriptografarString(nome & " " & senha & " " & nivel.ToString)) > 0
     End Function
 
+    ''' <summary>
+    ''' IniciarPrograma, after dropping frmShare's default instance: shown again by a new
+    ''' frm_Main2 after the first one was disposed, it brings Mono's X connection down.
+    ''' </summary>
+    Private Sub IniciarSenhas()
+        Global.EstoqueCupom.My.MyProject.Forms.frmShare = Nothing
+        IniciarPrograma()
+    End Sub
+
     ''' <summary>Restarts frm_Main2 on the same database, answering the start lock.</summary>
     Private Sub ReiniciarComSenha(ByVal nome As String, ByVal senha As String)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             f.Dispose()
         Next
+        Global.EstoqueCupom.My.MyProject.Forms.frmShare = Nothing
         Mensagens.Clear()
         tituloCheck = Nothing
         AoAbrirModal = ResponderCheck(nome, senha)
@@ -82,7 +92,7 @@ Public Class SenhasTests
 
     <Fact>
     Public Sub SenhaInicial_GravaAdministrador()
-        IniciarPrograma()
+        IniciarSenhas()
         CriarAdministrador()
         Assert.Equal(1, Preencher_dSetSenha_Count())
         Assert.True(Existe("admin", "abc123", 0))
@@ -90,7 +100,7 @@ Public Class SenhasTests
 
     <Fact>
     Public Sub Inicio_ComSenhas_RecusadaBloqueiaECertaAbre()
-        IniciarPrograma()
+        IniciarSenhas()
         CriarAdministrador()
 
         ReiniciarComSenha("admin", "errada")
@@ -106,7 +116,7 @@ Public Class SenhasTests
 
     <Fact>
     Public Sub Incluir_GravaNomeSenhaENivel()
-        IniciarPrograma()
+        IniciarSenhas()
         CriarAdministrador()
         IncluirSenha("ger", "111", 2)
         Assert.Contains("Senha OK...: Senha incluída com sucesso!", Mensagens)
@@ -115,7 +125,7 @@ Public Class SenhasTests
 
     <Fact>
     Public Sub Alterar_TrocaSenhaENivel()
-        IniciarPrograma()
+        IniciarSenhas()
         CriarAdministrador()
         IncluirSenha("ger", "111", 2)
         UsarSenhaMaster(Sub(m)
@@ -127,7 +137,6 @@ Public Class SenhasTests
                             m.cmbNovoNivel.SelectedIndex = 3
                             m.btnSalvarSenha.PerformClick()
                         End Sub)
-        Console.WriteLine("MSGS: " & String.Join("|", Mensagens))
         Assert.Contains("Senha OK...: Senha ALTERADA com sucesso!", Mensagens)
         Assert.False(Existe("ger", "111", 2))
         Assert.True(Existe("ger", "222", 3))
@@ -135,7 +144,7 @@ Public Class SenhasTests
 
     <Fact>
     Public Sub Excluir_PedeSenhaDeNivelAcimaEApaga()
-        IniciarPrograma()
+        IniciarSenhas()
         CriarAdministrador()
         IncluirSenha("ger", "111", 2)
         Dim excluir As Action(Of frmSenhaMaster3) = Sub(m)
@@ -157,7 +166,7 @@ Public Class SenhasTests
 
     <Fact>
     Public Sub SenhaMestra_AbreAdministradorEAltera()
-        IniciarPrograma()
+        IniciarSenhas()
         CriarAdministrador()
         UsarSenhaMaster(Sub(m)
                             m.rbAlterar.PerformClick()
@@ -181,7 +190,7 @@ Public Class SenhasTests
 
     <Fact>
     Public Sub Listar_MostraSenhasSoParaAdministrador()
-        IniciarPrograma()
+        IniciarSenhas()
         CriarAdministrador()
         IncluirSenha("ger", "111", 2)
         Dim linhas As New List(Of String)
@@ -210,7 +219,7 @@ Public Class SenhasTests
 
     <Fact>
     Public Sub SenhaCheck_SoNomeSenhaENivelSuficientesValidam()
-        IniciarPrograma()
+        IniciarSenhas()
         CriarAdministrador()
         IncluirSenha("ger", "111", 2)
         Dim checar As Func(Of Integer, Action(Of Form), Boolean) =
