@@ -65,7 +65,7 @@ Partial Class frmSenhaListar
         Me.dgvSenha.Name = "dgvSenha"
         Me.dgvSenha.ReadOnly = True
         Me.dgvSenha.RowHeadersVisible = False
-        Me.dgvSenha.RowTemplate.Height = 16
+        Me.dgvSenha.RowTemplate.Height = 20
         Me.dgvSenha.RowTemplate.ReadOnly = True
         Me.dgvSenha.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.dgvSenha.Size = New System.Drawing.Size(518, 339)
