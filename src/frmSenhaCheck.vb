@@ -8,7 +8,6 @@ Public Class frmSenhaCheck
 
     Private Sub frmSenhaCheck_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         senhaValidada = False
-        txtNome.Focus()
     End Sub
 
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
