@@ -205,6 +205,7 @@ Public Class SenhasTests
                                           linhas.Add(r.Cells(0).Value & " " & r.Cells(1).Value & " " & r.Cells(2).Value)
                                       Next
                                       l.Close()
+                                      l.Dispose()
                                   End Sub
 
         AoAbrirModal = listar("admin", "abc123")
