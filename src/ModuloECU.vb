@@ -477,8 +477,7 @@ Partial Module ModuloECU
 	End Enum
 
 	Public Sub Write_configTXT()
-		' ReDim(8) gives nine lines. The prnPrinter line has no matching case in the reader, so it
-		' is skipped on load.
+		' ReDim(8) gives nine lines; Ler_arrConfig_UpdateVariaveis reads each of them back on load.
 		ReDim arrConfig(8)
 		arrConfig.SetValue("ServerAddress = " + strEnderecoServer, 0)
 		arrConfig.SetValue("MinMax = " + strMinMax, 1)

@@ -18,7 +18,7 @@ Partial Public Class frmCupom
                 Return (True)
             Else
                 Dim IdItem As Integer = Existe_ItemNoEstoque(Trim(txtCodItem.Text))
-                intIdItemCupom = Existe_ItemNoEstoque(Trim(txtCodItem.Text))
+                intIdItemCupom = IdItem
                 ' -1 means the code was not found; the text is selected so the next entry replaces
                 ' it.
                 If IdItem = -1 Then

@@ -128,9 +128,9 @@ Partial Public Class frmCupom
             ModuloECU.editarCupom = False
             Me.Close()
             frmCupomEditar.ShowDialog()
+            Exit Sub
         End If
 
-        ' This also runs after the edit dialog returns.
         AbrirCupomSelecionado()
         Exit Sub
 
@@ -248,7 +248,7 @@ Partial Public Class frmCupom
 
         If dSet_CupomInput.Tables.Count > 0 Then dSet_CupomInput.Tables.Clear()
         If dSet_CupomUI.Tables.Count > 0 Then dSet_CupomUI.Tables.Clear()
-        If dSet_CupomItem.Tables.Count > 0 Then dSet_CupomUI.Tables.Clear()
+        If dSet_CupomItem.Tables.Count > 0 Then dSet_CupomItem.Tables.Clear()
         If dSetTotais.Tables.Count > 0 Then dSetTotais.Tables.Clear()
 
         Iniciar_dSet_CupomInput()

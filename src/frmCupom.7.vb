@@ -450,14 +450,13 @@ Partial Public Class frmCupom
         Dim Desconto As Double = 0
         Double.TryParse(txtValorDesconto.Text, Desconto)
         If Desconto = 0 Then
-
+            DescontoPercentual = 0
         Else ' ABATE O DESCONTO ATRAVÉS DO PERCENTUAL
             ' lblTotalCupom already holds the total after the discount, so the gross amount is
-            ' total plus discount. For example, a total of 90 and a discount of 10 give 10 * 100 /
-            ' 100 = 10 percent. When the discount is 0, DescontoPercentual keeps its previous
-            ' value.
+            ' total plus discount. For example, a total of 90 and a discount of 10 give 10 / 100 =
+            ' 0.10, the fraction tstFinalizar_Click takes off each profit.
             Dim Total As Double = Convert.ToDouble(lblTotalCupom.Text) + Desconto
-            DescontoPercentual = Desconto * 100 / Total
+            DescontoPercentual = Desconto / Total
         End If
         ' A zero, empty or non-numeric discount is stored as NULL rather than 0.
         If Desconto = 0 Then

@@ -515,7 +515,7 @@ Partial Class frmCupom
         Me.lblTotalCupom.ForeColor = System.Drawing.Color.DarkRed
         Me.lblTotalCupom.Location = New System.Drawing.Point(178, 83)
         Me.lblTotalCupom.Name = "lblTotalCupom"
-        Me.lblTotalCupom.Size = New System.Drawing.Size(131, 20)
+        Me.lblTotalCupom.Size = New System.Drawing.Size(131, 24)
         Me.lblTotalCupom.TabIndex = 148
         Me.lblTotalCupom.Text = "0,00"
         Me.lblTotalCupom.TextAlign = System.Drawing.ContentAlignment.MiddleRight

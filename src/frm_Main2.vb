@@ -1541,6 +1541,8 @@ Public Class frm_Main2
 
                     Case "yOrigem ="
                         Int32.TryParse(strValue, yOrigem)
+                    Case "prnPrinter ="
+                        prnPrinter = strValue
                     Case "Tamanho da fonte ="
                         Int32.TryParse(strValue, prnFonte)
                         ' Only 6, 7 or 8 are accepted; anything else, including a parse failure,
