@@ -132,6 +132,7 @@ Partial Public Class frmCupom
         End If
 
         AbrirCupomSelecionado()
+        notTotalizarCupom = False
         Exit Sub
 
     End Sub

@@ -97,8 +97,9 @@ Public Class frmItemConsultar
 
     Private Sub btnSair_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSair.Click
         intTemp = -1 '/ informar que o "Usuário NÃO selecionou um item."
-        ' Hide, not Close, keeps the form in place for another showing.
-        Me.Hide()
+        ' Closing a modal form only hides it, so it stays in place for another showing; under Mono
+        ' a plain Hide left the calling receipt disabled.
+        Me.Close()
     End Sub
 
     Private Sub btnSelecionar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelecionar.Click
@@ -112,7 +113,7 @@ Public Class frmItemConsultar
         ' columns. If parsing fails, TryParse sets intTemp to 0, not -1.
         Integer.TryParse(dGridItem.SelectedRows(0).Cells("IdItem").Value.ToString, intTemp) '/ informar que o "Usuário selecionou o Item 'X'."
         strTemp = dGridItem.SelectedRows(0).Cells("CodItem").Value.ToString
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub dGridItem_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles dGridItem.DoubleClick
