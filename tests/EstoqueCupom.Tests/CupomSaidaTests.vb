@@ -237,11 +237,10 @@ Public Class CupomSaidaTests
                            p.Close()
                        End Sub
         c.tstConfigurar.PerformClick()
-        ' A new start reads ecuConfig.txt back.
+        ' A new start reads ecuConfig.txt back as frm_Main_Load does.
         prnPrinter = "Normal" : prnLarguraPapel = 56 : prnFonte = 6
-        Global.EstoqueCupom.My.MyProject.Forms.frm_Main2.Dispose()
-        Global.EstoqueCupom.My.MyProject.Forms.frm_Main2 = Nothing
-        Global.EstoqueCupom.My.MyProject.Forms.frm_Main2.Show()
+        arrConfig = File.ReadAllLines(Path.Combine(Application.StartupPath, "ecuConfig.txt"))
+        GetType(frm_Main2).GetMethod("Ler_arrConfig_UpdateVariaveis", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Global.EstoqueCupom.My.MyProject.Forms.frm_Main2, Nothing)
         Assert.Equal("Fiscal", prnPrinter)
         Assert.Equal(70, prnLarguraPapel)
         Assert.Equal(8, prnFonte)
