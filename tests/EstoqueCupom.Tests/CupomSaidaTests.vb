@@ -8,6 +8,7 @@ Imports FirebirdSql.Data.FirebirdClient
 ''' </summary>
 <Collection("Programa")>
 Public Class CupomSaidaTests
+    Implements IDisposable
 
     ' ---------------------------------------------------------------- helpers of this area
 
@@ -21,8 +22,22 @@ Public Class CupomSaidaTests
         End Try
     End Function
 
+    ''' <summary>
+    ''' Closed modal default instances (the trial notice, the item lookup) are only hidden, and the
+    ''' watcher does not answer a form it has seen: they are disposed before and after each test.
+    ''' </summary>
+    Private Shared Sub CupomSaida_DescartarModais()
+        Global.EstoqueCupom.My.MyProject.Forms.frmShare = Nothing
+        Global.EstoqueCupom.My.MyProject.Forms.frmItemConsultar = Nothing
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CupomSaida_DescartarModais()
+    End Sub
+
     ''' <summary>Fresh program with 001 (10,00, cost 6,00, 20 in stock) and 002 (25,00, cost 15,00, 10 in stock); Novo Cupom on the Saída tab.</summary>
     Private Shared Function CupomSaida_Novo() As frmCupom
+        CupomSaida_DescartarModais()
         IniciarPrograma()
         CupomSaida_Consulta("INSERT INTO Item (CodItem, NomeItem, VUItem, IdUnidade, LucroBruto, VUentrada, EstoqueAtual) VALUES ('001', 'Caneta azul', 10, 1, 0, 6, 20)")
         CupomSaida_Consulta("INSERT INTO Item (CodItem, NomeItem, VUItem, IdUnidade, LucroBruto, VUentrada, EstoqueAtual) VALUES ('002', 'Caderno', 25, 1, 0, 15, 10)")
