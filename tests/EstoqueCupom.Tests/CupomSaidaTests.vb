@@ -182,6 +182,9 @@ Public Class CupomSaidaTests
                        End Sub
         c.tstAbrir.PerformClick()
         Application.DoEvents()
+        ' The receipt form closed for the editor is not loaded again afterwards.
+        Assert.True(c.IsDisposed)
+        Assert.Null(c.dgvCupom.DataSource)
         Assert.Equal(17D, CupomSaida_Numero("SELECT EstoqueAtual FROM Item WHERE CodItem='001'"))
         Assert.Equal(10D, CupomSaida_Numero("SELECT EstoqueAtual FROM Item WHERE CodItem='002'"))
         Assert.Equal(0D, CupomSaida_Numero("SELECT LucroBruto FROM Item WHERE CodItem='002'"))
