@@ -128,10 +128,11 @@ Partial Public Class frmCupom
             ModuloECU.editarCupom = False
             Me.Close()
             frmCupomEditar.ShowDialog()
+            Exit Sub
         End If
 
-        ' This also runs after the edit dialog returns.
         AbrirCupomSelecionado()
+        notTotalizarCupom = False
         Exit Sub
 
     End Sub
@@ -248,7 +249,7 @@ Partial Public Class frmCupom
 
         If dSet_CupomInput.Tables.Count > 0 Then dSet_CupomInput.Tables.Clear()
         If dSet_CupomUI.Tables.Count > 0 Then dSet_CupomUI.Tables.Clear()
-        If dSet_CupomItem.Tables.Count > 0 Then dSet_CupomUI.Tables.Clear()
+        If dSet_CupomItem.Tables.Count > 0 Then dSet_CupomItem.Tables.Clear()
         If dSetTotais.Tables.Count > 0 Then dSetTotais.Tables.Clear()
 
         Iniciar_dSet_CupomInput()
