@@ -146,10 +146,11 @@ Partial Public Class frmCupomE
             ' The flag is reset before the edit dialog opens so the next open does not route to
             ' editing again.
             ModuloECU.editarCupom = False
-            ' Me.Close does not end this handler; AbrirCupomSelecionado still runs after the edit
-            ' dialog returns.
+            ' Me.Close does not end this handler, so it leaves after the edit dialog returns
+            ' instead of going on to AbrirCupomSelecionado on the closed form.
             Me.Close()
             frmCupomEeditar.ShowDialog()
+            Exit Sub
         End If
 
         AbrirCupomSelecionado()
@@ -254,7 +255,7 @@ Partial Public Class frmCupomE
         End If
 
         If ModuloECU.dSet_CupomEntradaItem.Tables.Count > 0 Then
-            ModuloECU.dSet_CupomEntradaUI.Tables.Clear()
+            ModuloECU.dSet_CupomEntradaItem.Tables.Clear()
         End If
 
         If ModuloECU.dSetTotais.Tables.Count > 0 Then
@@ -502,6 +503,11 @@ Partial Public Class frmCupomE
     ''' movement update stops before either of the others runs.
     ''' </summary>
     Private Sub tstFinalizar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tstFinalizar.Click
+
+        ' A receipt with no lines (Novo Item enables this button) has nothing to finalise.
+        If dgvCupomEntrada.Rows.Count <= 0 Then
+            Exit Sub
+        End If
 
         Dim bolTemp As Boolean
 

@@ -100,6 +100,7 @@ Partial Public Class frmCupomE
 
                 btnSalvar.Enabled = True
 
+                intIdItemCupomEntrada = ItemEncontrado
                 PreencherTxt_com_DadosItem(ItemEncontrado)
 
                 txtQuantidade.SelectAll()
