@@ -6,13 +6,19 @@ Imports System.Drawing.Printing
 ''' </summary>
 <Collection("Programa")>
 Public Class CupomEntradaTests
+    Implements IDisposable
 
     Public Sub New()
         ' The watcher answers each form instance once; the start's trial notice is a default
-        ' instance that a second start would show again unanswered, so a fresh one is made.
+        ' instance that a second start would show again unanswered, so a fresh one is made
+        ' before and after each test.
         Global.EstoqueCupom.My.MyProject.Forms.frmShare = Nothing
         IniciarPrograma()
         EntradaCriarItens()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Global.EstoqueCupom.My.MyProject.Forms.frmShare = Nothing
     End Sub
 
     <Fact>
