@@ -228,7 +228,7 @@ Partial Class frmCupomE
         Me.lblTotalCupomEntrada.ForeColor = System.Drawing.Color.DarkRed
         Me.lblTotalCupomEntrada.Location = New System.Drawing.Point(192, 391)
         Me.lblTotalCupomEntrada.Name = "lblTotalCupomEntrada"
-        Me.lblTotalCupomEntrada.Size = New System.Drawing.Size(149, 20)
+        Me.lblTotalCupomEntrada.Size = New System.Drawing.Size(149, 24)
         Me.lblTotalCupomEntrada.TabIndex = 148
         Me.lblTotalCupomEntrada.Text = "0,00"
         Me.lblTotalCupomEntrada.TextAlign = System.Drawing.ContentAlignment.MiddleRight

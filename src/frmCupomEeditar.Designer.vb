@@ -332,7 +332,7 @@ Partial Class frmCupomEeditar
         Me.lblTotalCupom.ForeColor = System.Drawing.Color.Black
         Me.lblTotalCupom.Location = New System.Drawing.Point(155, 48)
         Me.lblTotalCupom.Name = "lblTotalCupom"
-        Me.lblTotalCupom.Size = New System.Drawing.Size(156, 20)
+        Me.lblTotalCupom.Size = New System.Drawing.Size(156, 24)
         Me.lblTotalCupom.TabIndex = 148
         Me.lblTotalCupom.Text = "0,00"
         Me.lblTotalCupom.TextAlign = System.Drawing.ContentAlignment.MiddleRight
