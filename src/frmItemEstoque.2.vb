@@ -551,6 +551,11 @@ Partial Public Class frmItemEstoque
             PreencherDsetItem()
             dGridItem.DataSource = dSetItem.Tables(0)
             ConfigurarGridItemEstoque()
+            ' The name list is refilled too, so each combo index still matches its row in dSetItem.
+            cmbNomeItemLocal.Items.Clear()
+            For p As Integer = 0 To dSetItem.Tables(0).Rows.Count - 1
+                cmbNomeItemLocal.Items.Add(dSetItem.Tables(0).Rows(p).Item(2).ToString)
+            Next
             ' indice holds the item id at this point. The result is the grid row for that id, or
             ' -1.
             indice = SelecionarGridItem(indice)

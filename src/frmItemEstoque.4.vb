@@ -60,13 +60,13 @@ Partial Public Class frmItemEstoque
         Else
             intIdUnidade = Convert.ToInt32(dSetItem.Tables(0).Rows(indexSetItem).Item(5))
         End If
-        ' The first unit with a matching id wins. Column 1 of the unit table is what the combo
+        ' The first unit with a matching id wins. Column 2 of the unit table is what the combo
         ' shows.
         For i = 0 To dSetUnidade.Tables(0).Rows.Count - 1
             If dSetUnidade.Tables(0).Rows(i).Item(0) Is Nothing Or dSetUnidade.Tables(0).Rows(i).Item(0) Is System.DBNull.Value Then
             Else
                 If intIdUnidade = Convert.ToInt32(dSetUnidade.Tables(0).Rows(i).Item(0)) Then
-                    strUnidade = Trim(dSetUnidade.Tables(0).Rows(i).Item(1).ToString)
+                    strUnidade = Trim(dSetUnidade.Tables(0).Rows(i).Item(2).ToString)
                     Exit For
                 End If
             End If

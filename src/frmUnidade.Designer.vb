@@ -150,7 +150,7 @@ Partial Class frmUnidade
         Me.btnExcluirUnidade.TabIndex = 24
         Me.btnExcluirUnidade.Text = "&Excluir"
         Me.btnExcluirUnidade.UseVisualStyleBackColor = False
-        Me.btnExcluirUnidade.Visible = False
+        Me.btnExcluirUnidade.Visible = True
         '
         'txtCodUnidade
         '

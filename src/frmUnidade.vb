@@ -14,7 +14,7 @@ Public Class frmUnidade
     ''' -1 means a new unit is being entered. Any other value is taken as the id of the unit shown
     ''' in the fields.
     ''' </summary>
-    Private IdUnidade_CliqueGridUnidade As Integer
+    Private IdUnidade_CliqueGridUnidade As Integer = -1
   
   
     ''' <summary>
@@ -113,13 +113,13 @@ Public Class frmUnidade
         End With
 
 
-        ' Only items loaded in dSetItem are checked. Column 6 of that table holds the unit id
+        ' Only items loaded in dSetItem are checked. Column 5 of that table holds the unit id
         ' compared here.
         Dim AxCountRowsItem As Integer = dSetItem.Tables(0).Rows.Count
         Dim AxCountColsItem As Integer = dSetItem.Tables(0).Columns.Count
 
         For Ax As Integer = 0 To AxCountRowsItem - 1  'Linhas do Item 
-            Dim AxSel_ID_UnidadeItem As Integer = Convert.ToInt32(dSetItem.Tables(0).Rows(Ax).Item(6))
+            Dim AxSel_ID_UnidadeItem As Integer = Convert.ToInt32(dSetItem.Tables(0).Rows(Ax).Item(5))
             If IdUnidade_CliqueGridUnidade = AxSel_ID_UnidadeItem Then
                 MsgBox("Não é possível excluir a unidade!" & Chr(13) & Chr(10) & "Há item do estoque utilizando esta unidade.", MsgBoxStyle.Information, "Erro...")
                 Exit Sub
@@ -133,7 +133,7 @@ Public Class frmUnidade
                 Exit Sub
         End Select
 
-        Dim AxComand As String = "Delete    FROM Unidade WHERE IdUnidade=parIdUnidade"
+        Dim AxComand As String = "Delete    FROM Unidade WHERE IdUnidade=@parIdUnidade"
         AxCmd = New FbCommand(AxComand, myConexaoF)
 
         AxCmd.Parameters.Add("parIdUnidade", FbDbType.Integer).Value = IdUnidade_CliqueGridUnidade
@@ -1072,7 +1072,7 @@ Public Class frmUnidade
         Dim myCmd As FbCommand
         Dim strSQL As String
 
-        strSQL = "INSERT INTO Unidade (CodUnidade, NomeUnidade) VALUES (parCodUnidade, parNomeUnidade)"
+        strSQL = "INSERT INTO Unidade (CodUnidade, NomeUnidade) VALUES (@parCodUnidade, @parNomeUnidade)"
         myCmd = New FbCommand(strSQL, myConexaoF)
 
         ' Sizes 10 and 50 match the MaxLength of txtCodUnidade and txtNomeUnidade.
@@ -1125,7 +1125,7 @@ Public Class frmUnidade
         Dim AxComand As String
 
        
-        AxComand = "UPDATE Unidade SET CodUnidade=parCodUnidade, NomeUnidade=parNomeUnidade WHERE IdUnidade=parIdUnidade"  
+        AxComand = "UPDATE Unidade SET CodUnidade=@parCodUnidade, NomeUnidade=@parNomeUnidade WHERE IdUnidade=@parIdUnidade"  
 
         Dim myCmd As FbCommand
 
