@@ -72,11 +72,9 @@ Partial Public Class frmItemEstoque
             Exit Sub
         End If
 
-        ' Movements are loaded only when needed. If no table exists after loading, the check
-        ' cannot run, so deletion is cancelled.
-        If dSetMovimento.Tables.Count <= 0 Then
-            Preencher_dSetMovimento()
-        End If
+        ' Movements are reloaded before every check, so those recorded since another window
+        ' loaded them are seen too. If no table exists after loading, deletion is cancelled.
+        Preencher_dSetMovimento()
 
         If dSetMovimento.Tables.Count <= 0 Then
             MsgBox("Erro no banco de dados: table Movimento inválida.", MsgBoxStyle.Information, "Exclusão Cancelada...")
