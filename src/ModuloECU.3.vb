@@ -153,6 +153,29 @@ Module ModuloECU
         Return True
     End Function
 
+    ''' <summary>
+    ''' The year's SumSai (strSumSaiVersao), in the layout CalcularEstoqueMinimo reads: IdSumSai,
+    ''' M1 to M12, IdItem and TotalSumSai at index 14. It is a view over that year's exits in
+    ''' Movimento, so it follows every receipt. Creating it fails quietly once it exists.
+    ''' </summary>
+    Public Sub CriarViewSumSai(ByVal ano As String)
+        Dim strMeses As String = String.Empty
+        For m As Integer = 1 To 12
+            strMeses &= " SUM(IIF(EXTRACT(MONTH FROM DiaMov) = " & m & ", QuantS, 0)),"
+        Next
+        Try
+            myConexaoF.Open()
+            Dim strSQL As String = "CREATE VIEW " & strSumSaiVersao & " (IdSumSai, M1, M2, M3, M4, M5, M6, M7, M8, M9, M10, M11, M12, IdItem, TotalSumSai) AS " & _
+                "SELECT IdItem," & strMeses & " IdItem, SUM(QuantS) FROM Movimento " & _
+                "WHERE QuantS > 0 AND EXTRACT(YEAR FROM DiaMov) = " & Convert.ToInt32(ano) & " GROUP BY IdItem"
+            Dim cmdView As New FbCommand(strSQL, myConexaoF)
+            cmdView.ExecuteNonQuery()
+        Catch ex As Exception
+        Finally
+            myConexaoF.Close()
+        End Try
+    End Sub
+
     Public Function CriarTableSaldoAnterior(ByVal ano As Integer) As Boolean
         Dim strNomeTabela As String
         strNomeTabela = "SaldoAnterior" + Convert.ToString(ano)

@@ -583,10 +583,10 @@ Partial Module ModuloECU
 
             strSQLbuscaSumSai &= strSumSaiVersao
 
-            strSQLbuscaSumSai &= " WHERE IdItem = parIdItem"
+            strSQLbuscaSumSai &= " WHERE IdItem = @parIdItem"
 
             Dim cmd = New FbCommand(strSQLbuscaSumSai, myConexaoF)
-            cmd.Parameters.Add("parIdItem", FbDbType.Integer).Value = IdItemX
+            cmd.Parameters.Add("@parIdItem", FbDbType.Integer).Value = IdItemX
             objAdaptadorF.SelectCommand = cmd
             objAdaptadorF.Fill(dSetTotal, "setTotal")
 

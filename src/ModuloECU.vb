@@ -310,7 +310,8 @@ Partial Module ModuloECU
 	
 	''' <summary>
 	''' Builds the per-year table names, for example "2019" gives "Movimento2019". Only these seven
-	''' names are set here. The other *Versao strings are left as they were.
+	''' names are set here. The other *Versao strings are left as they were. The year's SumSai is
+	''' made available as a view over Movimento.
 	''' </summary>
 	Public Sub ConfigurarStringVersao(ByVal ano As String)
 		strMovimentoVersao = "Movimento" & ano
@@ -320,6 +321,7 @@ Partial Module ModuloECU
 		strSumSaiVersao = "SumSai" & ano
 		strSumEntVersao = "SumEnt" & ano
 		strItemValorUnitarioVersao = "ItemValorUnitario" & ano
+		Call CriarViewSumSai(ano)
 	End Sub
 	''' <summary>
 	''' Column names and types here are the layout that stock-update code fills and reads. Renaming

@@ -229,6 +229,8 @@ Public Class frm_Main2
         ' Runs on every start. Each ALTER fails once its column exists, and that error is
         ' swallowed.
         Call CriarColuna_Pagamento_Parcela()
+        ' Names the current year's tables (SumSai read by CalcularEstoqueMinimo).
+        Call ConfigurarStringVersao(Now.Year.ToString)
 
         Dim result As Boolean
         ' If the password table cannot be read, the whole password check is skipped.

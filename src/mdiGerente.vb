@@ -127,13 +127,11 @@ Public Class mdiGerente
 
     Private Sub mdiGerente_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The MDI area is drawn by the MdiClient control, so its colour is set there.
-        ' dSetMovimento is loaded only when it has no table yet; with no movement rows the window
-        ' stays open without the list.
+        ' dSetMovimento is reloaded on every opening, so movements recorded since an earlier load
+        ' count; with no movement rows the window stays open without the list.
         ClientControl.BackColor = Color.Gray
         Cursor.Current = Cursors.WaitCursor
-        If dSetMovimento.Tables.Count <= 0 Then
-            Call Preencher_dSetMovimento()
-        End If
+        Call Preencher_dSetMovimento()
         If dSetMovimento.Tables.Count > 0 Then
             If dSetMovimento.Tables(0).Rows.Count <= 0 Then
                 MsgBox("Não há movimento de entrada/saída de itens no estoque.", MsgBoxStyle.Information, "Sem movimento...")
@@ -1104,24 +1102,25 @@ Public Class mdiGerente
             If iIdItemMov <> iEstoqueAnterior Then
                 'iEstoqueAnterior controla o item anterior
                 If iEstoqueAnterior = -1 Then
-                    ' The running value starts from the item's EstoqueA on its first movement in
-                    ' the period, read from dSetEstoqueAnterior.
+                    ' The item's stock before the period is its EstoqueA on its first movement in
+                    ' the period, read from dSetEstoqueAnterior; it stands in every month of the
+                    ' period until the movements below change it.
                     iID = Get_EstoqueAnterior(iIdItemMov)
-                    singValor = iID
+                    singValor = iID * xMeses
                 Else
                     'Preenchendo última linha para o item anterior no dsetGiro_IdItem_Giro
                     Dim intRowST As Integer
                     intRowST = dSetGiro_IdItem_Giro.Tables(0).Rows.Count
                     dSetGiro_IdItem_Giro.Tables(0).Rows(intRowST - 1)(0) = iEstoqueAnterior 'iDItem
-                    dSetGiro_IdItem_Giro.Tables(0).Rows(intRowST - 1)(1) = singValor 'soma do estoque
+                    dSetGiro_IdItem_Giro.Tables(0).Rows(intRowST - 1)(1) = iID 'estoque anterior ao período
                     dSetGiro_IdItem_Giro.Tables(0).Rows(intRowST - 1)(2) = intEntrada 'entrada no período
                     dSetGiro_IdItem_Giro.Tables(0).Rows(intRowST - 1)(3) = intSaida 'saída no período
                     If singValor <= 0 Then
                         dSetGiro_IdItem_Giro.Tables(0).Rows(intRowST - 1)(4) = DBNull.Value
                     Else
                         ' VB's / divides as Double even between Integers, so nothing is truncated
-                        ' before Convert.ToSingle. With 3 units out, a value of 22 and 3 months: 3
-                        ' / (22 / 3) ≈ 0.409. A value of zero or below leaves Giro as DBNull
+                        ' before Convert.ToSingle. With 3 units out, monthly stocks summing 36 and
+                        ' 3 months: 3 / (36 / 3) = 0.25. A sum of zero or below leaves Giro as DBNull
                         ' instead, which also avoids a division by zero.
                         singGiro = Convert.ToSingle(intSaida / (singValor / xMeses))
                         dSetGiro_IdItem_Giro.Tables(0).Rows(intRowST - 1)(4) = singGiro
@@ -1132,7 +1131,7 @@ Public Class mdiGerente
                     '/////////////////////////////////////////////////////////
                     'inserir nova linha
                     iID = Get_EstoqueAnterior(iIdItemMov)
-                    singValor = iID
+                    singValor = iID * xMeses
                 End If
                 ' adicionando novo RoW....
                 Dim nRowGiro1 As DataRow = dSetGiro_IdItem_Giro.Tables(0).NewRow
@@ -1152,16 +1151,19 @@ Public Class mdiGerente
             intEntrada = intEntrada + intEntradaLinha
 
 
-            ' Each month doubles the running value and adds that month's net movement. Starting
-            ' from 10, with entrada 5 and saída 3, gives 10 + (10 + 5 - 3) = 22.
-            singValor = singValor + (singValor + intEntradaLinha - intSaidaLinha)
+            ' singValor sums the stock of every month of the period: the month's net movement
+            ' (anomes, column 1) changes the stock of that month and of each later one up to the
+            ' final month. Starting from 10 over 3 months, entrada 5 and saída 3 in the second
+            ' month give 10 + 12 + 12 = 34.
+            Dim strAnoMes As String = dSetGiro.Tables(0).Rows(iRowItens)(1).ToString
+            singValor = singValor + (intEntradaLinha - intSaidaLinha) * (DateDiff(DateInterval.Month, DateSerial(CInt(strAnoMes.Substring(0, 4)), CInt(strAnoMes.Substring(4, 2)), 1), dteFinalPeriodo_Giro) + 1)
             ' The last source row closes the last item, because no later IdItem change will write
             ' it.
             If iRowItens = dSetGiro.Tables(0).Rows.Count - 1 Then
                 Dim intRowST As Integer
                 intRowST = dSetGiro_IdItem_Giro.Tables(0).Rows.Count
                 dSetGiro_IdItem_Giro.Tables(0).Rows(intRowST - 1)(0) = iIdItemMov 'iDItem
-                dSetGiro_IdItem_Giro.Tables(0).Rows(intRowST - 1)(1) = singValor 'soma do estoque
+                dSetGiro_IdItem_Giro.Tables(0).Rows(intRowST - 1)(1) = iID 'estoque anterior ao período
                 dSetGiro_IdItem_Giro.Tables(0).Rows(intRowST - 1)(2) = intEntrada 'entrada no período
                 dSetGiro_IdItem_Giro.Tables(0).Rows(intRowST - 1)(3) = intSaida 'saída no período
                 If singValor <= 0 Then
@@ -1547,7 +1549,7 @@ Public Class mdiGerente
             Return False
         End If
 
-        If DiaInicial > DiaFinal Then
+        If dteInicialEstoque > dteFinalEstoque Then
             MsgBox("Banco de dados - table Movimento parece incorreto. Data do último movimento deve ser MAIOR que data inicial.", MsgBoxStyle.Information, "Erro...")
             Return False
         Else

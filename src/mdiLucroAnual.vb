@@ -235,8 +235,8 @@ Public Class mdiLucroAnual
         Next
         For i = 0 To dSetLucroPeriodo.Tables(0).Rows.Count - 1
             For j = 4 To dSetLucroPeriodo.Tables(0).Columns.Count - 1
-                ' Month names are read only inside the row loop, so at least one row is needed for
-                ' arrMeses to be set.
+                ' Month names are set here for each row and read again from the columns below, so
+                ' a period without rows still gets them.
                 arrMeses(j - 4) = dSetLucroPeriodo.Tables(0).Columns(j).ColumnName.ToString
                 Dim cntRows As Double = 0
                 ' A DBNull cell becomes "" and fails to parse, leaving 0, so null cells add
@@ -249,7 +249,7 @@ Public Class mdiLucroAnual
         Dim intMes As Integer
         Dim iano As String = String.Empty
         For i = 0 To arrMeses.Count - 1
-            strMes = arrMeses(i).ToString
+            strMes = dSetLucroPeriodo.Tables(0).Columns(i + 4).ColumnName
             ' The column name must have the two-digit year at position 2 and the month at 4;
             ' characters "2403" there give month 3 and year "24".
             iano = strMes.Substring(2, 2)

@@ -235,7 +235,7 @@ Partial Public Class mdiSaida
 
 
         ' Each month total is summed over all rows. The labels are rewritten on every row with the
-        ' same names.
+        ' same names, and read again from the columns below, so a period without rows still gets them.
         For lin As Integer = 0 To ModuloECU.dSetSaidaPeriodo.Tables(0).Rows.Count - 1
             For col As Integer = 4 To ModuloECU.dSetSaidaPeriodo.Tables(0).Columns.Count - 1
                 arrColLabels(col - 4) = ModuloECU.dSetSaidaPeriodo.Tables(0).Columns(col).ColumnName.ToString()
@@ -249,7 +249,7 @@ Partial Public Class mdiSaida
         Next
 
         For c2 As Integer = 0 To arrColLabels.Count - 1
-            Dim Ddd As String = arrColLabels(c2).ToString()
+            Dim Ddd As String = ModuloECU.dSetSaidaPeriodo.Tables(0).Columns(c2 + 4).ColumnName
             ' Column names must have at least six characters, with a month number from 1 to 12 at
             ' positions 4-5, or Substring or arrNomeMes fails. For "201403", ss is "14" and intit
             ' is 3, so the label is the first three letters of arrNomeMes(2) followed by "14".
