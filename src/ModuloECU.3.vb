@@ -166,8 +166,8 @@ Module ModuloECU
         Try
             myConexaoF.Open()
             Dim strSQL As String = "CREATE VIEW " & strSumSaiVersao & " (IdSumSai, M1, M2, M3, M4, M5, M6, M7, M8, M9, M10, M11, M12, IdItem, TotalSumSai) AS " & _
-                "SELECT IdItem," & strMeses & " IdItem, SUM(QuantS) FROM Movimento " & _
-                "WHERE QuantS > 0 AND EXTRACT(YEAR FROM DiaMov) = " & Convert.ToInt32(ano) & " GROUP BY IdItem"
+                "SELECT mov.IdItem," & strMeses & " mov.IdItem, SUM(QuantS) FROM Movimento AS mov " & _
+                "WHERE QuantS > 0 AND EXTRACT(YEAR FROM DiaMov) = " & Convert.ToInt32(ano) & " GROUP BY mov.IdItem"
             Dim cmdView As New FbCommand(strSQL, myConexaoF)
             cmdView.ExecuteNonQuery()
         Catch ex As Exception
