@@ -85,6 +85,19 @@ End Module
 
 <Collection("Programa")>
 Public Class GerenciarTests
+    Implements IDisposable
+
+    ''' <summary>
+    ''' The analysis windows refuse to close (they hide), so the management window is closed with
+    ''' its own Fechar, which disposes them, before the next test starts the program again.
+    ''' </summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        AoAbrirModal = Nothing
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If TypeOf f Is EstoqueCupom.mdiGerente Then CType(f, EstoqueCupom.mdiGerente).tstFechar.PerformClick()
+        Next
+        Application.DoEvents()
+    End Sub
 
     Private ReadOnly Property Gerente As EstoqueCupom.mdiGerente
         Get
@@ -264,14 +277,11 @@ Public Class GerenciarTests
         GerInserirMovimento(a, 0, 60, New Date(Now.Year, Now.Month, 1).AddHours(1), 600D, 120D, 100)
         PreencherDsetItem()
         Dim item = Global.EstoqueCupom.My.MyProject.Forms.frmItemEstoque
-        item.Show()
-        Application.DoEvents()
-        Dim linha As DataGridViewRow = item.dGridItem.Rows.Cast(Of DataGridViewRow).First(Function(r) Convert.ToInt32(r.Cells("IdItem").Value) = a)
-        item.dGridItem.CurrentCell = linha.Cells(1)
+        ' The item chosen in the form (its lookups set the shared intIdItem).
+        intIdItem = a
         GerClicar(item, "picEstoqueMinimo_Click")
         ' 60 out this year, a month's average over the months so far, for 30 days of coverage.
         Assert.Equal(CInt(60 / Now.Month).ToString, item.txtEstoqueMinimo.Text)
-        item.Close()
     End Sub
 
 End Class
