@@ -103,7 +103,7 @@ Public Class CupomEntradaTests
         Assert.True(f.pnlEditar.Enabled)
     End Sub
 
-    <Fact(Skip:="Under Mono frmItemConsultar's Me.Hide() ends ShowDialog but leaves frmCupomE disabled, so Salvar Item cannot be clicked; Me.Close() there mends it (outside this area).")>
+    <Fact>
     Public Sub Consultar_F4_ItemEscolhidoEntraNaLinha()
         Dim f As frmCupomE = EntradaNovoCupom()
         AoAbrirModal = Sub(m As Form)
