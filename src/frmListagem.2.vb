@@ -5,6 +5,77 @@ Option Strict On
 Partial Public Class frmListagem
     Inherits System.Windows.Forms.Form
 
+    Private Sub PrintDocument1_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument1.BeginPrint
+        ' Page map for the item list, laid out as PrintDocument2_BeginPrint does for its own
+        ' document: keys are band * maxPagesWide + column slice.
+        PrintDocument1.OriginAtMargins = True
+        PrintDocument1.DefaultPageSettings.Margins = New System.Drawing.Printing.Margins(0, 0, 0, 0)
+
+        pages = New Dictionary(Of Integer, pageDetails)
+
+        Dim vWidth As Integer = CInt(PrintDocument1.DefaultPageSettings.PrintableArea.Width) - 40
+        Dim vHeight As Integer = CInt(PrintDocument1.DefaultPageSettings.PrintableArea.Height) - 40
+
+        Dim page As Integer = 0
+        pages.Add(page, New pageDetails)
+        Dim pageCols As Integer = 1
+        Dim pageWidth As Integer = 0
+
+        For col As Integer = 1 To dgvPrint.Columns.Count - 1
+            If pageWidth + dgvPrint.Columns(col).Width < vWidth Then
+                pageWidth += dgvPrint.Columns(col).Width
+                pageCols += 1
+            Else
+                pages(page) = New pageDetails With {.columns = pageCols, .rows = 0, .startCol = pages(page).startCol}
+                pageWidth = dgvPrint.RowHeadersWidth + dgvPrint.Columns(col).Width
+                pageCols = 1
+                page += 1
+                pages.Add(page, New pageDetails With {.startCol = col})
+            End If
+
+            If col = dgvPrint.Columns.Count - 1 Then
+                If pages(page).columns = 0 Then
+                    pages(page) = New pageDetails With {.columns = pageCols, .rows = 0, .startCol = pages(page).startCol}
+                End If
+            End If
+        Next
+
+        maxPagesWide = pages.Keys.Max + 1
+
+        Dim masterPageNo As Integer = 0
+        Dim pageHeight As Integer = dgvPrint.ColumnHeadersHeight
+        Dim pageRows As Integer = 0
+
+        For row As Integer = 0 To dgvPrint.Rows.Count - 2 'Last Datarow Is -1 + RowHeaderRow - 1
+            If pageHeight + dgvPrint.Rows(row).Height < vHeight Then
+                pageHeight += dgvPrint.Rows(row).Height
+                pageRows += 1
+            Else
+                For col As Integer = 0 To maxPagesWide - 1
+                    pages(masterPageNo + col) = New pageDetails With {.columns = pages(masterPageNo + col).columns, .rows = pageRows, _
+                                                                      .startCol = pages(masterPageNo + col).startCol, .startRow = pages(masterPageNo).startRow}
+                Next
+                masterPageNo += maxPagesWide
+                For col As Integer = 0 To maxPagesWide - 1
+                    pages.Add(masterPageNo + col, New pageDetails With {.columns = pages(col).columns, .rows = 0, .startCol = pages(col).startCol, .startRow = row})
+                Next
+                pageHeight = dgvPrint.ColumnHeadersHeight + dgvPrint.Rows(row).Height
+                pageRows = 1
+            End If
+
+            If row = dgvPrint.Rows.Count - 2 Then
+                For col As Integer = 0 To maxPagesWide - 1
+                    If pages(masterPageNo + col).rows = 0 Then
+                        pages(masterPageNo + col) = New pageDetails With {.columns = pages(masterPageNo + col).columns, .rows = pageRows, _
+                                                                          .startCol = pages(masterPageNo + col).startCol, .startRow = pages(masterPageNo + col).startRow}
+                    End If
+                Next
+            End If
+        Next
+
+        maxPagesTall = pages.Count \ maxPagesWide
+    End Sub
+
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
 
         Static pageNumber As Integer = 1
@@ -177,6 +248,37 @@ Partial Public Class frmListagem
         pnlDicas.Left = 10
         pnlDicas.Top = 0
         rpvECU.RefreshReport()
+    End Sub
+
+    ''' <summary>
+    ''' The document of the list shown, as frmListagem_Resize maps tstIndice to its grid.
+    ''' </summary>
+    Private Function DocumentoDaListagem() As System.Drawing.Printing.PrintDocument
+        Select Case tstIndice
+            Case 0
+                Return PrintDocument1
+            Case 1, 2
+                Return PrintDocument2
+            Case 3
+                Return PrintDocument3
+            Case 4
+                Return PrintDocument4
+            Case 5
+                Return PrintDocument5
+        End Select
+        Return Nothing
+    End Function
+
+    Private Sub btnPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPreview.Click
+        PrintPreviewDialog1.Document = DocumentoDaListagem()
+        PrintPreviewDialog1.ShowDialog()
+    End Sub
+
+    Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
+        PrintDialog1.Document = DocumentoDaListagem()
+        If PrintDialog1.ShowDialog() = DialogResult.OK Then
+            PrintDialog1.Document.Print()
+        End If
     End Sub
 
     Private Sub frmListagem_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing

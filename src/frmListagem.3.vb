@@ -136,7 +136,7 @@ Partial Public Class frmListagem
     ''' Lists, per item, the entry and exit quantities and values for the period and the balance
     ''' EntradaSaida, with three totals below.
     ''' </summary>
-    Private Sub tstES_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tstES_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tstES.Click
         tstIndice = 3
         ConfigurarPanels()
         grES.Visible = True

@@ -10,7 +10,7 @@ Partial Public Class frmListagem
     ''' maxPagesWide = 3, keys 0-2 hold the first block of rows for each column slice and keys 3-5
     ''' hold the next block, so key = rowBand * maxPagesWide + columnSlice.
     ''' </summary>
-    Private Sub PrintDocument3_BeginPrint(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
+    Private Sub PrintDocument3_BeginPrint(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument3.BeginPrint
         PrintDocument3.OriginAtMargins = True
         PrintDocument3.DefaultPageSettings.Margins = New Printing.Margins(0, 0, 0, 0)
 
@@ -128,7 +128,7 @@ Partial Public Class frmListagem
         maxPagesTall = pages.Count \ maxPagesWide 'Qtd de páginas p/ comprimento
     End Sub
 
-    Private Sub PrintDocument3_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub PrintDocument3_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument3.PrintPage
         ' These Static values survive between PrintPage calls. Each call prints one page starting
         ' at currentPage and returns with HasMorePages set. Both are reset after the last page so
         ' the next print job starts at page 1.
@@ -249,7 +249,7 @@ Partial Public Class frmListagem
         tstSaida.PerformClick()
     End Sub
 
-    Private Sub btnListarES_Click(sender As Object, e As EventArgs)
+    Private Sub btnListarES_Click(sender As Object, e As EventArgs) Handles btnListarES.Click
         tstES.PerformClick()
     End Sub
 

@@ -11,7 +11,7 @@ Partial Public Class frmListagem
     ''' Example: 3 slices and 2 bands give keys 0-2 for the top rows and 3-5 for the rows below.
     ''' </summary>
     Private Sub PrintDocument4_BeginPrint(ByVal sender As Object, _
-     ByVal e As System.Drawing.Printing.PrintEventArgs)
+     ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument4.BeginPrint
 
         ' With zero margins and OriginAtMargins, drawing coordinates start at the paper edge.
         PrintDocument4.OriginAtMargins = True
@@ -184,7 +184,7 @@ Partial Public Class frmListagem
     End Sub
 
     Private Sub PrintDocument4_PrintPage(ByVal sender As Object, _
-     ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+     ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument4.PrintPage
 
         ' The total shown as "Pág. n/total" is the number of entries in pages, counting every
         ' horizontal slice as its own sheet.
@@ -348,7 +348,7 @@ Partial Public Class frmListagem
     ''' BeginPrint sets what PrintPage draws.
     ''' </summary>
     Private Sub PrintDocument5_BeginPrint(ByVal sender As Object, _
-     ByVal e As System.Drawing.Printing.PrintEventArgs)
+     ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument5.BeginPrint
 
         PrintDocument5.OriginAtMargins = True
         PrintDocument5.DefaultPageSettings.Margins = _

@@ -23,7 +23,7 @@ Partial Public Class frmListagem
 
     ' Define variables required to manage multiple pages of printing in the
     ' datagridview's printing event handler
-    Private Sub PrintDocument5_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+    Private Sub PrintDocument5_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument5.PrintPage
 
         ' Begin the page with the header cell (take into account the header width)
 
