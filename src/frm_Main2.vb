@@ -1382,8 +1382,9 @@ Public Class frm_Main2
         fileinfo = New FileInfo(pathLocalDbfile)
         If fileinfo.Exists Then
             ' ServerType=1 selects the embedded Firebird server of the ADO.NET provider, so the
-            ' database file is opened from the install folder.
-            strConexaoF = "User=SYSDBA;Password=masterkey;Datasource=localhost;Port=3050;Dialect=3;Charset=NONE;Role=;Connection lifetime=15;Pooling=true;MinPoolSize=0;MaxPoolSize=50;Packet Size=8192;ServerType=1;Database="
+            ' database file is opened from the install folder. Pooling is off: the pool's cleanup
+            ' detaches idle embedded connections on other threads, and the embedded engine then hangs.
+            strConexaoF = "User=SYSDBA;Password=masterkey;Datasource=localhost;Port=3050;Dialect=3;Charset=NONE;Role=;Connection lifetime=15;Pooling=false;MinPoolSize=0;MaxPoolSize=50;Packet Size=8192;ServerType=1;Database="
 
             ' This only sets the connection string on the shared connection; no connection is
             ' opened here.

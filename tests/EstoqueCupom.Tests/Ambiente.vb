@@ -42,8 +42,6 @@ Public Module Ambiente
 
     Private Sub IniciarVigia()
         If vigia IsNot Nothing Then Return
-        ' FirebirdClient's pool cleans itself on thread-pool threads; Mono's small pool starves.
-        ThreadPool.SetMinThreads(50, 50)
         vigia = New Thread(AddressOf Vigiar) With {.IsBackground = True}
         vigia.Start()
     End Sub
@@ -81,7 +79,7 @@ End Module
 
 ''' <summary>
 ''' Every test class joins this collection, so that they run one at a time and, at the end, the
-''' forms close and the pooled embedded connections let go before the runner exits.
+''' forms close before the runner exits.
 ''' </summary>
 <CollectionDefinition("Programa")>
 Public Class Programa
@@ -95,6 +93,5 @@ Public Class Encerramento
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             f.Dispose()
         Next
-        FbConnection.ClearAllPools()
     End Sub
 End Class
