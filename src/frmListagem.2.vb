@@ -13,8 +13,8 @@ Partial Public Class frmListagem
 
         pages = New Dictionary(Of Integer, pageDetails)
 
-        Dim vWidth As Integer = CInt(PrintDocument1.DefaultPageSettings.PrintableArea.Width) - 40
-        Dim vHeight As Integer = CInt(PrintDocument1.DefaultPageSettings.PrintableArea.Height) - 40
+        Dim vWidth As Integer = CInt(PrintDocument1.DefaultPageSettings.Bounds.Width) - 40
+        Dim vHeight As Integer = CInt(PrintDocument1.DefaultPageSettings.Bounds.Height) - 40
 
         Dim page As Integer = 0
         pages.Add(page, New pageDetails)

@@ -311,8 +311,8 @@ Partial Public Class frmListagem
                 vHeight = CInt(Me.PrintDocument2.DefaultPageSettings.PrintableArea.Height) - 40
             End If
         Else
-            vWidth = CInt(Me.PrintDocument2.DefaultPageSettings.PrintableArea.Width) - 40
-            vHeight = CInt(Me.PrintDocument2.DefaultPageSettings.PrintableArea.Height) - 40
+            vWidth = CInt(Me.PrintDocument2.DefaultPageSettings.Bounds.Width) - 40
+            vHeight = CInt(Me.PrintDocument2.DefaultPageSettings.Bounds.Height) - 40
         End If
 
         ' first page

@@ -39,8 +39,8 @@ Partial Public Class frmListagem
 
             End If
         Else
-            availableWidth = PrintDocument3.DefaultPageSettings.PrintableArea.Width - 40
-            availableheight = PrintDocument3.DefaultPageSettings.PrintableArea.Height - 40
+            availableWidth = PrintDocument3.DefaultPageSettings.Bounds.Width - 40
+            availableheight = PrintDocument3.DefaultPageSettings.Bounds.Height - 40
         End If
 
 

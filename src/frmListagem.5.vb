@@ -42,9 +42,9 @@ Partial Public Class frmListagem
             End If
         Else
             printableWidth = _
-             CInt(PrintDocument4.DefaultPageSettings.PrintableArea.Width) - 40
+             CInt(PrintDocument4.DefaultPageSettings.Bounds.Width) - 40
             printableHeight = _
-             CInt(PrintDocument4.DefaultPageSettings.PrintableArea.Height) - 40
+             CInt(PrintDocument4.DefaultPageSettings.Bounds.Height) - 40
         End If
 
         Dim intPageCount As Integer = 0
@@ -375,9 +375,9 @@ Partial Public Class frmListagem
             End If
         Else
             printableWidth = _
-             CInt(PrintDocument5.DefaultPageSettings.PrintableArea.Width) - 40
+             CInt(PrintDocument5.DefaultPageSettings.Bounds.Width) - 40
             printableHeight = _
-             CInt(PrintDocument5.DefaultPageSettings.PrintableArea.Height) - 40
+             CInt(PrintDocument5.DefaultPageSettings.Bounds.Height) - 40
         End If
 
         Dim intPageCount As Integer = 0
