@@ -271,7 +271,10 @@ Partial Public Class frmListagem
 
     Private Sub btnPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPreview.Click
         PrintPreviewDialog1.Document = DocumentoDaListagem()
+        ' Mono's preview leaves its own controller on the document; Imprimir needs the one it had.
+        Dim controlador As System.Drawing.Printing.PrintController = PrintPreviewDialog1.Document.PrintController
         PrintPreviewDialog1.ShowDialog()
+        PrintPreviewDialog1.Document.PrintController = controlador
     End Sub
 
     Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click

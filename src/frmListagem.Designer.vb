@@ -357,7 +357,7 @@ Partial Class frmListagem
         Me.lblTotalEE.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblTotalEE.Location = New System.Drawing.Point(306, 10)
         Me.lblTotalEE.Name = "lblTotalEE"
-        Me.lblTotalEE.Size = New System.Drawing.Size(104, 12)
+        Me.lblTotalEE.Size = New System.Drawing.Size(104, 13)
         Me.lblTotalEE.TabIndex = 23
         Me.lblTotalEE.Text = "lblTotalEE"
         Me.lblTotalEE.TextAlign = System.Drawing.ContentAlignment.MiddleRight
