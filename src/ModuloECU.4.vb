@@ -365,7 +365,14 @@ Partial Module ModuloECU
     End Sub
 
     Public Sub ThreadAguardeSub()
-        frmBar.ShowDialog()
+        ' The bar runs its own message loop on this thread, as ShowDialog does on Windows without
+        ' disabling the other threads' forms (Mono's would stay disabled after the Abort), and is
+        ' taken down by the caller's Abort.
+        Try
+            Application.Run(frmBar)
+        Catch ex As ThreadAbortException
+            frmBar.Dispose()
+        End Try
         If ThreadAguarde Is Thread.CurrentThread Then
             ThreadAguarde.Join()
         End If
