@@ -136,7 +136,7 @@ Partial Public Class frmListagem
     ''' Lists, per item, the entry and exit quantities and values for the period and the balance
     ''' EntradaSaida, with three totals below.
     ''' </summary>
-    Private Sub tstES_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tstES_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tstES.Click
         tstIndice = 3
         ConfigurarPanels()
         grES.Visible = True
@@ -311,8 +311,8 @@ Partial Public Class frmListagem
                 vHeight = CInt(Me.PrintDocument2.DefaultPageSettings.PrintableArea.Height) - 40
             End If
         Else
-            vWidth = CInt(Me.PrintDocument2.DefaultPageSettings.PrintableArea.Width) - 40
-            vHeight = CInt(Me.PrintDocument2.DefaultPageSettings.PrintableArea.Height) - 40
+            vWidth = CInt(Me.PrintDocument2.DefaultPageSettings.Bounds.Width) - 40
+            vHeight = CInt(Me.PrintDocument2.DefaultPageSettings.Bounds.Height) - 40
         End If
 
         ' first page

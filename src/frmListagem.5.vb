@@ -11,7 +11,7 @@ Partial Public Class frmListagem
     ''' Example: 3 slices and 2 bands give keys 0-2 for the top rows and 3-5 for the rows below.
     ''' </summary>
     Private Sub PrintDocument4_BeginPrint(ByVal sender As Object, _
-     ByVal e As System.Drawing.Printing.PrintEventArgs)
+     ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument4.BeginPrint
 
         ' With zero margins and OriginAtMargins, drawing coordinates start at the paper edge.
         PrintDocument4.OriginAtMargins = True
@@ -42,9 +42,9 @@ Partial Public Class frmListagem
             End If
         Else
             printableWidth = _
-             CInt(PrintDocument4.DefaultPageSettings.PrintableArea.Width) - 40
+             CInt(PrintDocument4.DefaultPageSettings.Bounds.Width) - 40
             printableHeight = _
-             CInt(PrintDocument4.DefaultPageSettings.PrintableArea.Height) - 40
+             CInt(PrintDocument4.DefaultPageSettings.Bounds.Height) - 40
         End If
 
         Dim intPageCount As Integer = 0
@@ -184,7 +184,7 @@ Partial Public Class frmListagem
     End Sub
 
     Private Sub PrintDocument4_PrintPage(ByVal sender As Object, _
-     ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+     ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument4.PrintPage
 
         ' The total shown as "Pág. n/total" is the number of entries in pages, counting every
         ' horizontal slice as its own sheet.
@@ -348,7 +348,7 @@ Partial Public Class frmListagem
     ''' BeginPrint sets what PrintPage draws.
     ''' </summary>
     Private Sub PrintDocument5_BeginPrint(ByVal sender As Object, _
-     ByVal e As System.Drawing.Printing.PrintEventArgs)
+     ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument5.BeginPrint
 
         PrintDocument5.OriginAtMargins = True
         PrintDocument5.DefaultPageSettings.Margins = _
@@ -375,9 +375,9 @@ Partial Public Class frmListagem
             End If
         Else
             printableWidth = _
-             CInt(PrintDocument5.DefaultPageSettings.PrintableArea.Width) - 40
+             CInt(PrintDocument5.DefaultPageSettings.Bounds.Width) - 40
             printableHeight = _
-             CInt(PrintDocument5.DefaultPageSettings.PrintableArea.Height) - 40
+             CInt(PrintDocument5.DefaultPageSettings.Bounds.Height) - 40
         End If
 
         Dim intPageCount As Integer = 0
