@@ -109,6 +109,45 @@ Public Class ListagemTests
     End Sub
 
     <Fact>
+    Public Sub Listagem_ItensTodos_MostraUnidadeEFornecedorPeloNome_EVisualiza()
+        Dim f As frmListagem = AbrirListagemComDados()
+        f.tstItem.PerformClick()
+        Dim linhas As DataRowCollection = LinhasListagem(f)
+        Assert.Equal(2, linhas.Count)
+        Assert.Equal("Caneta azul", linhas(0)("NomeItem"))
+        Assert.Equal("Unidade(s)", linhas(0)("NomeUnidade"))
+        Assert.Equal("Distribuidora Sol", linhas(0)("NomeFornecedor"))
+        Assert.Equal("Caixa", linhas(1)("NomeUnidade"))
+        Assert.Equal(14, f.dgvPrint.Columns.Count)
+        VisualizarListagem(f)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Listagem_ItensCamposEscolhidos_SoOsCamposMarcados_EVisualiza()
+        Dim f As frmListagem = AbrirListagemComDados()
+        f.tstItem.PerformClick()
+        f.chkTudo.Checked = False
+        f.chk2.Checked = True
+        f.chk7.Checked = True
+        f.btnListarItem.PerformClick()
+        Assert.Equal(New String() {"Nome do Item", "Fornecedor"}, f.dgvPrint.Columns.Cast(Of DataGridViewColumn)().Select(Function(c) c.HeaderText).ToArray())
+        Assert.Equal("Distribuidora Sol", LinhasListagem(f)(0)(1))
+        VisualizarListagem(f)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Listagem_ItensCampos_NenhumMarcado_PedeUmCampo()
+        Dim f As frmListagem = AbrirListagemComDados()
+        f.tstItem.PerformClick()
+        f.chkTudo.Checked = False
+        f.btnListarItem.PerformClick()
+        Assert.Contains("Selecionar...: Selecione algum campo para listar.", Mensagens)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Listagem_Entradas_DoAnoComTotal_EVisualiza()
         Dim f As frmListagem = AbrirListagemComDados()
         f.tstEntrada.PerformClick()
