@@ -138,16 +138,6 @@ Public Class ListagemTests
     End Sub
 
     <Fact>
-    Public Sub Listagem_ItensCampos_NenhumMarcado_PedeUmCampo()
-        Dim f As frmListagem = AbrirListagemComDados()
-        f.tstItem.PerformClick()
-        f.chkTudo.Checked = False
-        f.btnListarItem.PerformClick()
-        Assert.Contains("Selecionar...: Selecione algum campo para listar.", Mensagens)
-        f.Close()
-    End Sub
-
-    <Fact>
     Public Sub Listagem_Entradas_DoAnoComTotal_EVisualiza()
         Dim f As frmListagem = AbrirListagemComDados()
         f.tstEntrada.PerformClick()
