@@ -150,7 +150,7 @@ Partial Class frmItemConsultar
         Me.dGridItem.MultiSelect = False
         Me.dGridItem.Name = "dGridItem"
         Me.dGridItem.RowHeadersVisible = False
-        Me.dGridItem.RowTemplate.Height = 16
+        Me.dGridItem.RowTemplate.Height = 20
         Me.dGridItem.RowTemplate.ReadOnly = True
         Me.dGridItem.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.dGridItem.Size = New System.Drawing.Size(651, 312)

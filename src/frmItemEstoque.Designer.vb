@@ -143,7 +143,7 @@ Partial Class frmItemEstoque
         Me.dGridItem.Name = "dGridItem"
         Me.dGridItem.ReadOnly = True
         Me.dGridItem.RowHeadersVisible = False
-        Me.dGridItem.RowTemplate.Height = 16
+        Me.dGridItem.RowTemplate.Height = 20
         Me.dGridItem.RowTemplate.ReadOnly = True
         Me.dGridItem.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.dGridItem.Size = New System.Drawing.Size(914, 239)
@@ -286,7 +286,7 @@ Partial Class frmItemEstoque
         Me.picEstoqueMaximo.TabIndex = 152
         Me.picEstoqueMaximo.TabStop = False
         Me.ToolTip1.SetToolTip(Me.picEstoqueMaximo, "Calcular o estoque máximo(2 x est.mínimo).")
-        Me.picEstoqueMaximo.Visible = False
+        Me.picEstoqueMaximo.Visible = True
         '
         'Label22
         '
@@ -378,7 +378,7 @@ Partial Class frmItemEstoque
         Me.picEstoqueMinimo.TabIndex = 153
         Me.picEstoqueMinimo.TabStop = False
         Me.ToolTip1.SetToolTip(Me.picEstoqueMinimo, "Calcular o estoque mínimo.")
-        Me.picEstoqueMinimo.Visible = False
+        Me.picEstoqueMinimo.Visible = True
         '
         'Label2
         '

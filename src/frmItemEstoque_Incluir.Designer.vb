@@ -635,7 +635,7 @@ Partial Class frmItemEstoque_Incluir
         Me.dGridIncluir.Name = "dGridIncluir"
         Me.dGridIncluir.ReadOnly = True
         Me.dGridIncluir.RowHeadersVisible = False
-        Me.dGridIncluir.RowTemplate.Height = 16
+        Me.dGridIncluir.RowTemplate.Height = 20
         Me.dGridIncluir.RowTemplate.ReadOnly = True
         Me.dGridIncluir.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.dGridIncluir.Size = New System.Drawing.Size(900, 189)

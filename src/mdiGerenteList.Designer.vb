@@ -54,7 +54,7 @@ Partial Class mdiGerenteList
         Me.dGridGerente.Name = "dGridGerente"
         Me.dGridGerente.ReadOnly = True
         Me.dGridGerente.RowHeadersVisible = False
-        Me.dGridGerente.RowTemplate.Height = 16
+        Me.dGridGerente.RowTemplate.Height = 20
         Me.dGridGerente.RowTemplate.ReadOnly = True
         Me.dGridGerente.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.dGridGerente.Size = New System.Drawing.Size(874, 496)

@@ -154,7 +154,7 @@ Partial Class mdiGiro
         Me.dgvGiroFull.Name = "dgvGiroFull"
         Me.dgvGiroFull.ReadOnly = True
         Me.dgvGiroFull.RowHeadersVisible = False
-        Me.dgvGiroFull.RowTemplate.Height = 16
+        Me.dgvGiroFull.RowTemplate.Height = 20
         Me.dgvGiroFull.RowTemplate.ReadOnly = True
         Me.dgvGiroFull.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.dgvGiroFull.Size = New System.Drawing.Size(844, 463)

@@ -75,7 +75,7 @@ Partial Class mdiSaida
         Me.dgvSaida.Name = "dgvSaida"
         Me.dgvSaida.ReadOnly = True
         Me.dgvSaida.RowHeadersVisible = False
-        Me.dgvSaida.RowTemplate.Height = 16
+        Me.dgvSaida.RowTemplate.Height = 20
         Me.dgvSaida.RowTemplate.ReadOnly = True
         Me.dgvSaida.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.dgvSaida.Size = New System.Drawing.Size(810, 436)
