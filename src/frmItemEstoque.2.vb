@@ -96,11 +96,11 @@ Partial Public Class frmItemEstoque
     Private Sub frmItemEstoque_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim i As Integer, j As Integer, k As Integer
 
-        ' The wait message is shown modeless on this same thread while the data loads (a modal
-        ' box on a second thread locks every window under Mono), and is closed near the end of Load.
+        ' The wait message runs on its own thread while the data loads, and is stopped near the
+        ' end of Load.
+        ThreadAguarde = New System.Threading.Thread(AddressOf ThreadAguardeSub)
         strAguarde = "Carregando o Estoque... Aguarde, por favor."
-        frmBar.Show()
-        frmBar.Refresh()
+        ThreadAguarde.Start()
 
         formLoading = True
         novoItem = False
@@ -162,9 +162,9 @@ Partial Public Class frmItemEstoque
 
         formLoading = False
 
-        ' Any exception from closing the wait message is ignored.
+        ' Any exception from stopping the wait thread is ignored.
         Try
-            frmBar.Close()
+            ThreadAguarde.Abort()
         Catch ex As Exception
         End Try
 
