@@ -522,6 +522,7 @@ Partial Public Class frmCupom
         If boolFinalizar = False Then
             Cursor.Current = Cursors.Default : Exit Sub
         End If
+        PreencherDsetItem()
         ' The toolbar is reset only after both database writes succeed.
         tstCancelar.Enabled = False : tstFinalizar.Enabled = False : tstImprimir.Enabled = False
         tstAbrir.Enabled = True : tstNovo.Enabled = True : btnExcluir.Enabled = False : btnSalvar.Enabled = False

@@ -443,6 +443,7 @@ Partial Public Class frmCupomE
         myNewRowInput(5) = Convert.ToDouble(txtValorTotal.Text) 'Valor Total
         myNewRowInput(6) = 3 'Tipo de Movimento(1-NovoItem-Novo;2-ItemVendido;3-ItemRetirado;4-ItemAdicionado)
         myNewRowInput(7) = intIdCupomEntrada
+        myNewRowInput(9) = dSetItem.Tables(0).Rows(intIndexItem)(13) 'Estoque antes da entrada
 
         Dim decPrecoC As Decimal = 0.0
         Decimal.TryParse(txtValorUnitarioX.Text, decPrecoC)

@@ -536,6 +536,7 @@ Partial Public Class frmCupomE
             Cursor.Current = Cursors.Default
             Exit Sub
         End If
+        PreencherDsetItem()
 
         MsgBox("Entradas incluídas no Estoque com sucesso!", MsgBoxStyle.Information, "Inclusão efetuada...")
         ' The grid is emptied before tstCancelar runs, so its "voucher will be lost" prompt is

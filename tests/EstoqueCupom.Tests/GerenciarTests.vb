@@ -284,4 +284,41 @@ Public Class GerenciarTests
         Assert.Equal(CInt(60 / Now.Month).ToString, item.txtEstoqueMinimo.Text)
     End Sub
 
+    ' ---------------------------------------------------------------- issue 13: stock before each movement
+
+    ''' <summary>
+    ''' Item 10001 (stock 10): an entry of 5, then two sales (2, then 3) finalised one after the
+    ''' other through the receipts. Each movement stores the stock before it, and Giro over a
+    ''' period that opens with the entry opens with the entry's 10.
+    ''' </summary>
+    <Fact>
+    Public Sub EstoqueA_EntradaESegundaVendaGuardamOEstoqueAntesEAbremOGiro()
+        IniciarPrograma()
+        EntradaCriarItens()
+        Dim e As frmCupomE = EntradaNovoCupom()
+        EntradaLancar(e, "10001", 5)
+        e.tstFinalizar.PerformClick()
+        Global.EstoqueCupom.My.MyProject.Forms.frm_Main2.tstNovoCupomS.PerformClick()
+        Dim c As frmCupom = Application.OpenForms.OfType(Of frmCupom)().Last()
+        For Each q As String In {"2", "3"}
+            c.txtCodItem.Text = "10001"
+            EntradaTecla(c.txtCodItem, ChrW(13))
+            c.txtQuantidade.Text = q
+            c.btnSalvar.PerformClick()
+            c.tstFinalizar.PerformClick()
+            c.tstNovo.PerformClick()
+        Next
+        Assert.Equal(10, CInt(EntradaValor("SELECT EstoqueA FROM Movimento WHERE QuantE=5")))
+        Assert.Equal(15, CInt(EntradaValor("SELECT EstoqueA FROM Movimento WHERE QuantS=2")))
+        Assert.Equal(13, CInt(EntradaValor("SELECT EstoqueA FROM Movimento WHERE QuantS=3")))
+
+        AbrirGerente()
+        Gerente.txtDiaInicial.Text = Format(Now, "dd/MM/yyyy")
+        Gerente.txtDiaFinal.Text = Format(Now.AddMonths(1), "dd/MM/yyyy")
+        Gerente.tstGiro.PerformClick()
+        Application.DoEvents()
+        Dim giro As DataTable = CType(Global.EstoqueCupom.My.MyProject.Forms.mdiGiro.dgvGiroFull.DataSource, DataTable)
+        Assert.Equal(10, GerLinha(giro, "10001")("EstoqueA"))
+    End Sub
+
 End Class
