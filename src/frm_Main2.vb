@@ -957,7 +957,7 @@ Public Class frm_Main2
         ' This base name is always 18 characters: "estoque_" is 8, the year 4, and the month and
         ' day 2 each, plus the underscores.
         Dim strBackup As String = "estoque_" & strDataAno & "_" & strDataMes & "_" & strDataDia
-        Dim fName As String = System.IO.Path.Combine(pwBk, strBackup & ".fdb") ' nome do backup a ser criado
+        Dim fName As String = System.IO.Path.Combine(pwBk, strBackup & ".FDB") ' nome do backup a ser criado
         Dim k As Integer = 2
         Dim j As Integer = 5
         Do While j = 5
@@ -1018,7 +1018,7 @@ Public Class frm_Main2
         ' Declining the confirmation reopens the picker. Only Cancel in the picker itself leaves
         ' without restoring.
         Do While Not uiOK
-            fileDialog.Filter = "Banco de dados Firebird(*.fdb)|*.fdb|All files (*.*)|*.*"
+            fileDialog.Filter = "Banco de dados Firebird(*.FDB)|*.FDB|All files (*.*)|*.*"
             fileDialog.Title = "Selecione um backup para restaurar o banco de dados do EstoqueCupom"
             fileDialog.InitialDirectory = pwBk
             fileDialog.FileName = ""

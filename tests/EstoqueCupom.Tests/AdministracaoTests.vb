@@ -13,11 +13,12 @@ Public Class AdministracaoTests
     End Property
 
     ''' <summary>
-    ''' Answers OK to the Copiar confirmation (Ambiente's watcher closes boxes, which answers Cancel).
+    ''' Answers OK to the Copiar and Restaurar confirmations (Ambiente's watcher closes boxes, which
+    ''' answers Cancel).
     ''' </summary>
     Private Shared Sub ConfirmarMsgBoxAdministracao(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible AndAlso f.Text = "Copiar banco de dados..." Then f.DialogResult = DialogResult.OK
+            If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible AndAlso (f.Text = "Copiar banco de dados..." OrElse f.Text = "Recuperação da base de dados...") Then f.DialogResult = DialogResult.OK
         Next
     End Sub
 
@@ -56,6 +57,31 @@ Public Class AdministracaoTests
         Dim esperado As String = Path.Combine(pasta, "estoque_" & Format(Now.Date, "yyyy_MM_dd") & ".FDB")
         Assert.True(File.Exists(esperado), String.Join(" | ", Mensagens))
         Assert.Equal(New FileInfo(Path.Combine(Application.StartupPath, "estoque.fdb")).Length, New FileInfo(esperado).Length)
+    End Sub
+
+    <Fact>
+    Public Sub Copiar_DuasNoDiaListadasNoRestaurar()
+        IniciarPrograma()
+        Dim pasta As String = Path.Combine(Application.StartupPath, "Backup")
+        If Directory.Exists(pasta) Then Directory.Delete(pasta, True)
+        Dim listadas As New List(Of String)
+        ' Restaurar's file picker lists what its filter lets through; closing it cancels.
+        AoAbrirModal = Sub(f)
+                           listadas.AddRange(f.Controls.OfType(Of ListView)().Single().Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
+                           f.Close()
+                       End Sub
+        AddHandler Application.Idle, AddressOf ConfirmarMsgBoxAdministracao
+        Try
+            Principal.tstBackup.PerformClick()
+            Principal.tstBackup.PerformClick()
+            Principal.mnuRestaurarDados.Enabled = True ' as the start without estoque.fdb leaves it
+            Principal.mnuRestaurarDados.PerformClick()
+        Finally
+            RemoveHandler Application.Idle, AddressOf ConfirmarMsgBoxAdministracao
+        End Try
+        Dim nome As String = "estoque_" & Format(Now.Date, "yyyy_MM_dd")
+        Assert.True(File.Exists(Path.Combine(pasta, nome & "(2).FDB")), String.Join(" | ", Mensagens))
+        Assert.Equal({nome & "(2).FDB", nome & ".FDB"}, listadas.OrderBy(Function(n) n, StringComparer.Ordinal))
     End Sub
 
     <Fact>
