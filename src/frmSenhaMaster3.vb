@@ -448,6 +448,7 @@ Public Class frmSenhaMaster3
 
             If txtSenhaMasterChek = strSenhaMaster Then
                 frmSenhaAdministrador.ShowDialog()
+                Exit Sub
             End If
         End If
 
@@ -529,7 +530,7 @@ Public Class frmSenhaMaster3
 
             Dim novoNivelX As Integer = 3
             Dim novoNivel As String = String.Empty
-            If cmbNivel.SelectedText = cmbNovoNivel.SelectedText Then
+            If cmbNivel.SelectedIndex = cmbNovoNivel.SelectedIndex Then
                 'o nível não foi alterado
             Else
                 nivelAlterado = True

@@ -143,6 +143,27 @@ Public Class SenhasTests
     End Sub
 
     <Fact>
+    Public Sub Alterar_SoNivel_AbreNoInicio()
+        IniciarSenhas()
+        CriarAdministrador()
+        IncluirSenha("ger", "111", 2)
+        UsarSenhaMaster(Sub(m)
+                            m.rbAlterar.PerformClick()
+                            m.txtNome.Text = "ger"
+                            m.txtSenhaAtual.Text = "111"
+                            m.cmbNivel.Focus()
+                            m.cmbNivel.SelectedIndex = 2
+                            m.txtNovaSenha.Text = "111"
+                            m.cmbNovoNivel.Focus()
+                            m.cmbNovoNivel.SelectedIndex = 1
+                            m.btnSalvarSenha.Focus() ' as the click on it does
+                            m.btnSalvarSenha.PerformClick()
+                        End Sub)
+        ReiniciarComSenha("ger", "111")
+        Assert.True(Principal.pnlMain.Enabled, String.Join(" | ", Mensagens))
+    End Sub
+
+    <Fact>
     Public Sub Excluir_PedeSenhaDeNivelAcimaEApaga()
         IniciarSenhas()
         CriarAdministrador()
@@ -170,6 +191,7 @@ Public Class SenhasTests
         CriarAdministrador()
         UsarSenhaMaster(Sub(m)
                             m.rbAlterar.PerformClick()
+                            m.txtNome.Text = "admin"
                             m.txtSenhaAtual.Text = strSenhaMaster
                             m.btnSalvarSenha.PerformClick()
                         End Sub,
@@ -183,7 +205,7 @@ Public Class SenhasTests
                             a.txtSenha.Text = "xyz"
                             a.btnSalvarSenha.PerformClick()
                         End Sub)
-        Assert.Contains("Senha OK...: Administrador ALTERADO com sucesso!", Mensagens)
+        Assert.Equal({"Senha OK...: Administrador ALTERADO com sucesso!"}, Mensagens)
         Assert.False(Existe("admin", "abc123", 0))
         Assert.True(Existe("chefe", "xyz", 0))
     End Sub
