@@ -139,6 +139,18 @@ Public Class ItensEstoqueTests
     End Sub
 
     <Fact>
+    Public Sub Unidade_ComAcentos_VoltaIgual()
+        ItensIniciar()
+        Dim u = Global.EstoqueCupom.My.MyProject.Forms.frmUnidade
+        u.Show()
+        u.txtCodUnidade.Text = "CX" : u.txtNomeUnidade.Text = "Caixa de feijão e maçã"
+        u.btnSalvarUnidade.Enabled = True ' as typing in the fields does
+        u.btnSalvarUnidade.PerformClick()
+        Assert.Equal("Caixa de feijão e maçã", ItensSql("SELECT NomeUnidade FROM Unidade WHERE CodUnidade = 'CX'"))
+        u.Close()
+    End Sub
+
+    <Fact>
     Public Sub Unidade_EmUso_NaoExcluiSemUso_Exclui()
         ItensIniciar()
         ItensSql("INSERT INTO Unidade (CodUnidade, NomeUnidade) VALUES ('KG', 'Quilo(s)')")
