@@ -43,12 +43,12 @@ Public Class frmCupomAbrir
             If dSetCupomAbrir.Tables(0).Rows.Count > 0 Then
             Else
                 MsgBox("Não há cupons cadastrados.", MsgBoxStyle.Information, "Sem movimento...")
-                Me.Close()
+                Me.BeginInvoke(New MethodInvoker(AddressOf Close))
                 Exit Sub
             End If
         Else
             MsgBox("Não há cupons cadastrados.", MsgBoxStyle.Information, "Sem movimento...")
-            Me.Close()
+            Me.BeginInvoke(New MethodInvoker(AddressOf Close))
             Exit Sub
         End If
 

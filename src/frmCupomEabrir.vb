@@ -49,12 +49,12 @@ Public Class frmCupomEabrir
             If dSetCupomAbrir.Tables(0).Rows.Count > 0 Then
             Else
                 MsgBox("Não há cupons cadastrados.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Sem movimento...")
-                Me.Close()
+                Me.BeginInvoke(New MethodInvoker(AddressOf Close))
                 Exit Sub
             End If
         Else
             MsgBox("Não há cupons cadastrados.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Sem movimento...")
-            Me.Close()
+            Me.BeginInvoke(New MethodInvoker(AddressOf Close))
             Exit Sub
         End If
 

@@ -264,4 +264,13 @@ Public Class CupomSaidaTests
         Assert.Equal(8, prnFonte)
     End Sub
 
+    <Fact>
+    Public Sub AbrirCupomSemCupons_AvisaEOProgramaSegue()
+        CupomSaida_DescartarModais()
+        IniciarPrograma()
+        Global.EstoqueCupom.My.MyProject.Forms.frm_Main2.tstAbrirCupomS.PerformClick()
+        Global.EstoqueCupom.My.MyProject.Forms.frm_Main2.tstAbrirCupomE.PerformClick()
+        Assert.Equal(2, Mensagens.FindAll(Function(m) m = "Sem movimento...: Não há cupons cadastrados.").Count)
+    End Sub
+
 End Class
