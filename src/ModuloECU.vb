@@ -303,6 +303,7 @@ Partial Module ModuloECU
 	Public intIdServerClient As Integer
 	Public strNomeServerClient As String
 	Public strFormaPagamento As String = String.Empty
+	Public strClienteCupom As String = String.Empty
 	''' <summary>
 	''' Starts at 1, meaning a single instalment when nothing else is chosen.
 	''' </summary>

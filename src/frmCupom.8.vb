@@ -72,6 +72,7 @@ Partial Public Class frmCupom
         ConfigurarGridCupom()
 
         txtParcela.Text = intParcela.ToString
+        txtCliente.Text = strClienteCupom
 
         ' Option Compare Text makes these matches ignore case. Any other stored text selects
         ' rbOutra and shows the raw value.

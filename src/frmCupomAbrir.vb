@@ -162,6 +162,7 @@ Public Class frmCupomAbrir
                 dblDesconto = 0 'desconto do cupom
                 Decimal.TryParse(dgvCupomAbrir.Rows(i).Cells(4).Value.ToString, dblDesconto) 'desconto do cupom
                 strFormaPagamento = dgvCupomAbrir.Rows(i).Cells(6).Value.ToString  'forma de pagamento
+                strClienteCupom = dgvCupomAbrir.Rows(i).Cells(5).Value.ToString  'cliente do cupom
                 ' An empty or non-numeric instalment count is taken as 1.
                 Dim boolParcelaParsed As Boolean = Integer.TryParse(dgvCupomAbrir.Rows(i).Cells(7).Value.ToString, intParcela) 'numero de parcelas da venda.
                 If Not boolParcelaParsed Then

@@ -162,6 +162,7 @@ Partial Public Class frmCupomE
 
         intIdCupomEntrada = intIdCupomSelecionado
         Preencher_DadosIniciais_Txt()
+        txtCliente.Text = strClienteCupom
 
         Dim carregarOK As Boolean = Preencher_dSet_CupomEntradaUI_AbrirCupomEntrada()
         If carregarOK = False Then

@@ -177,6 +177,7 @@ Public Class frmCupomEabrir
                 ' shared values.
                 DateTime.TryParse(dgvCupom.Rows(i).Cells(2).Value.ToString, dteTemp)
                 Decimal.TryParse(dgvCupom.Rows(i).Cells(3).Value.ToString, decTemp)
+                strClienteCupom = dgvCupom.Rows(i).Cells(4).Value.ToString
                 Dim part As Decimal = 0
 
                 notTotalizarCupom = True

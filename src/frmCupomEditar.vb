@@ -36,6 +36,7 @@ Public Class frmCupomEditar
         End If
 
         txtParcela.Text = intParcela.ToString
+        txtCliente.Text = strClienteCupom
         Dim strTemp As String = Trim(strFormaPagamento)
 
         ' Option Compare Text makes these comparisons case-insensitive. Any other text selects

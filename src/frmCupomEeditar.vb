@@ -37,6 +37,7 @@ Public Class frmCupomEeditar
         ' If loading fails, the grid stays unbound and the buttons keep their designer state.
         If Preencher_dSet_CupomUI_AbrirCupom() = False Then Exit Sub
         txtParcela.Text = ModuloECU.intParcela.ToString()
+        txtCliente.Text = ModuloECU.strClienteCupom
         Dim strForma As String = Trim(ModuloECU.strFormaPagamento)
 
         ' Option Compare Text makes these comparisons case-insensitive, so "dinheiro" also

@@ -127,6 +127,7 @@ Public Class CupomEntradaTests
         Dim f As frmCupomE = EntradaNovoCupom()
         EntradaLancar(f, "10001", 3)
         EntradaLancar(f, "20002", 2)
+        f.txtCliente.Text = "Papelaria Norte"
         f.tstFinalizar.PerformClick()
         f.Close()
 
@@ -142,6 +143,7 @@ Public Class CupomEntradaTests
         Assert.Equal(2, v.dgvCupomEntrada.Rows.Count)
         Assert.Equal("31,50", v.lblTotalCupomEntrada.Text)
         Assert.Contains("No.Cupom-Entradas: 1", v.txtCupom.Text)
+        Assert.Equal("Papelaria Norte", v.txtCliente.Text)
 
         ' Mono refuses even a print preview while no printer is installed (CUPS), so F6 is tried
         ' only where one is.
@@ -158,9 +160,11 @@ Public Class CupomEntradaTests
     Public Sub Abrir_F2_EditarNaoReabreOCupomFechado()
         Dim f As frmCupomE = EntradaNovoCupom()
         EntradaLancar(f, "10001", 3)
+        f.txtCliente.Text = "Papelaria Norte"
         f.tstFinalizar.PerformClick()
 
         Dim editor As frmCupomEeditar = Nothing
+        Dim fornecedor As String = Nothing
         AoAbrirModal = Sub(m As Form)
                            If TypeOf m Is frmCupomEabrir Then
                                Dim a As frmCupomEabrir = DirectCast(m, frmCupomEabrir)
@@ -168,12 +172,14 @@ Public Class CupomEntradaTests
                                a.btnEditar.PerformClick()
                            Else
                                editor = DirectCast(m, frmCupomEeditar)
+                               fornecedor = editor.txtCliente.Text
                                m.Close()
                            End If
                        End Sub
         f.tstAbrir.PerformClick()
 
         Assert.NotNull(editor)
+        Assert.Equal("Papelaria Norte", fornecedor)
         Assert.True(f.IsDisposed)
         Assert.Null(f.dgvCupomEntrada.DataSource)
     End Sub

@@ -154,12 +154,14 @@ Public Class CupomSaidaTests
         Assert.Equal("45,00", v.lblSubTotal.Text)
         Assert.Equal("40,50", v.lblTotalCupom.Text)
         Assert.True(v.rbOutra.Checked)
+        Assert.Equal("Maria", v.txtCliente.Text)
         Assert.False(v.pnlCupom.Enabled)
     End Sub
 
     <Fact>
     Public Sub AbrirF2Editar_AlteraEExcluiLinhaNoEstoqueENoTotal()
         Dim c As frmCupom = CupomSaida_VendaComDesconto()
+        Dim cliente As String = Nothing
         AoAbrirModal = Sub(f As Form)
                            If TypeOf f Is frmCupomAbrir Then
                                Dim a As frmCupomAbrir = DirectCast(f, frmCupomAbrir)
@@ -168,6 +170,7 @@ Public Class CupomSaidaTests
                                a.btnEditar.PerformClick()
                            ElseIf TypeOf f Is frmCupomEditar Then
                                Dim ed As frmCupomEditar = DirectCast(f, frmCupomEditar)
+                               cliente = ed.txtCliente.Text
                                ' Rows as the query gives them: find 001 (2 units) and 002.
                                Dim i001 As Integer = If(ed.dgvCupom.Rows(0).Cells(1).Value.ToString.Trim = "001", 0, 1)
                                ed.dgvCupom.CurrentCell = ed.dgvCupom.Rows(i001).Cells(1)
@@ -182,6 +185,7 @@ Public Class CupomSaidaTests
                        End Sub
         c.tstAbrir.PerformClick()
         Application.DoEvents()
+        Assert.Equal("Maria", cliente)
         ' The receipt form closed for the editor is not loaded again afterwards.
         Assert.True(c.IsDisposed)
         Assert.Null(c.dgvCupom.DataSource)
