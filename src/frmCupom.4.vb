@@ -243,6 +243,7 @@ Partial Public Class frmCupom
         rbDinheiro.Checked = True
         txtParcela.Text = "1"
         txtOutra.Text = ""
+        txtCliente.Text = "Cliente Preferencial"
 
         decTemp = Nothing
         dteTemp = DateAndTime.Now

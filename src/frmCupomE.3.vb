@@ -243,6 +243,7 @@ Partial Public Class frmCupomE
             Exit Sub
         End If
         LimparTxts()
+        txtCliente.Text = "Fornecedor - diversos..."
 
         ModuloECU.dteTemp = Now
 

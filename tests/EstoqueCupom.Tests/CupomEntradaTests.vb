@@ -52,6 +52,7 @@ Public Class CupomEntradaTests
     Public Sub Novo_F3_SegundoCupomNaoSomaOPrimeiroDeNovo()
         Dim f As frmCupomE = EntradaNovoCupom()
         EntradaLancar(f, "10001", 3)
+        f.txtCliente.Text = "Papelaria Norte"
         f.tstFinalizar.PerformClick()
         f.tstNovo.PerformClick()
         EntradaLancar(f, "20002", 1)
@@ -60,6 +61,7 @@ Public Class CupomEntradaTests
         Assert.Equal(13, EntradaEstoque(1))
         Assert.Equal(6, EntradaEstoque(2))
         Assert.Equal(12D, CDec(EntradaValor("SELECT ValorCupomEntrada FROM CupomEntrada WHERE IdCupomEntrada=2")))
+        Assert.Equal("Fornecedor - diversos...", CStr(EntradaValor("SELECT ClienteCupomEntrada FROM CupomEntrada WHERE IdCupomEntrada=2")))
     End Sub
 
     <Fact>

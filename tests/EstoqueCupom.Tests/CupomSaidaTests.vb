@@ -108,6 +108,7 @@ Public Class CupomSaidaTests
         Assert.Equal(4D, CupomSaida_Numero("SELECT LucroBruto FROM Movimento WHERE OrigemNum=2"))
         Assert.Equal(11.2D, CupomSaida_Numero("SELECT LucroBruto FROM Item WHERE CodItem='001'"))
         Assert.Equal(10D, CupomSaida_Numero("SELECT ValorCupom FROM Cupom WHERE IdCupom=2"))
+        Assert.Equal("Cliente Preferencial", CStr(CupomSaida_Consulta("SELECT ClienteCupom FROM Cupom WHERE IdCupom=2")))
     End Sub
 
     <Fact>
