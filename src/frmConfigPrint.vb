@@ -26,6 +26,7 @@ Public Class frmConfigPrint
         ' stops the panel from being shown or hidden.
         If rb.Name = "rbFiscal" Then
             pnlPrint.Visible = True
+            pnlPrint.Enabled = True
         ElseIf rb.Name = "rbNormal" Then
             pnlPrint.Visible = False
         End If
@@ -148,8 +149,7 @@ Public Class frmConfigPrint
         Else '  Desbilita painel de config. de papel e fonte...
             ' Any value other than Fiscal, including an empty string, is stored back as Normal.
             prnPrinter = "Normal"
-            ' Here the panel is disabled but stays visible; rbFiscal_Click toggles Visible instead
-            ' of Enabled.
+            ' Here the panel is disabled but stays visible until rbFiscal_Click enables it.
             pnlPrint.Enabled = False
             rbFiscal.Checked = False : rbNormal.Enabled = True
         End If

@@ -251,11 +251,13 @@ Public Class CupomSaidaTests
     Public Sub ConfigurarF7_GravaEReleImpressoraLarguraEFonte()
         Dim c As frmCupom = CupomSaida_Novo()
         CupomSaida_Item(c, "001", "1")
+        Dim usavel As Boolean
         AoAbrirModal = Sub(f As Form)
                            Dim p As frmConfigPrint = DirectCast(f, frmConfigPrint)
                            p.rbFiscal.PerformClick()
-                           p.rb70.Checked = True
-                           p.rb8.Checked = True
+                           usavel = p.pnlPrint.Enabled
+                           p.rb70.PerformClick()
+                           p.rb8.PerformClick()
                            p.btnSalvar.PerformClick()
                            p.Close()
                        End Sub
@@ -264,6 +266,7 @@ Public Class CupomSaidaTests
         prnPrinter = "Normal" : prnLarguraPapel = 56 : prnFonte = 6
         arrConfig = File.ReadAllLines(Path.Combine(Application.StartupPath, "ecuConfig.txt"))
         GetType(frm_Main2).GetMethod("Ler_arrConfig_UpdateVariaveis", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Global.EstoqueCupom.My.MyProject.Forms.frm_Main2, Nothing)
+        Assert.True(usavel)
         Assert.Equal("Fiscal", prnPrinter)
         Assert.Equal(70, prnLarguraPapel)
         Assert.Equal(8, prnFonte)
