@@ -639,6 +639,7 @@ Partial Public Class frmCupom
 
         ' Item entry is closed together with the receipt.
         Me.pnlEditar.Enabled = False
+        dgvCupom.Focus()
         txtCupom.Text = "" 'Pre preencher ok 08apr17
         tstNovo.Checked = True
     End Sub 'Cancelar

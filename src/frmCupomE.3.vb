@@ -114,6 +114,7 @@ Partial Public Class frmCupomE
         btnExcluir.Enabled = False
         btnSalvar.Enabled = False
         pnlEditar.Enabled = False
+        dgvCupomEntrada.Focus()
         txtCupom.Text = ""
         tstNovo.Checked = True
 
