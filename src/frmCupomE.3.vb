@@ -114,6 +114,7 @@ Partial Public Class frmCupomE
         btnExcluir.Enabled = False
         btnSalvar.Enabled = False
         pnlEditar.Enabled = False
+        dgvCupomEntrada.Focus()
         txtCupom.Text = ""
         tstNovo.Checked = True
 
@@ -243,6 +244,7 @@ Partial Public Class frmCupomE
             Exit Sub
         End If
         LimparTxts()
+        txtCliente.Text = "Fornecedor - diversos..."
 
         ModuloECU.dteTemp = Now
 

@@ -49,12 +49,12 @@ Public Class frmCupomEabrir
             If dSetCupomAbrir.Tables(0).Rows.Count > 0 Then
             Else
                 MsgBox("Não há cupons cadastrados.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Sem movimento...")
-                Me.Close()
+                Me.BeginInvoke(New MethodInvoker(AddressOf Close))
                 Exit Sub
             End If
         Else
             MsgBox("Não há cupons cadastrados.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Sem movimento...")
-            Me.Close()
+            Me.BeginInvoke(New MethodInvoker(AddressOf Close))
             Exit Sub
         End If
 
@@ -177,6 +177,7 @@ Public Class frmCupomEabrir
                 ' shared values.
                 DateTime.TryParse(dgvCupom.Rows(i).Cells(2).Value.ToString, dteTemp)
                 Decimal.TryParse(dgvCupom.Rows(i).Cells(3).Value.ToString, decTemp)
+                strClienteCupom = dgvCupom.Rows(i).Cells(4).Value.ToString
                 Dim part As Decimal = 0
 
                 notTotalizarCupom = True

@@ -108,6 +108,7 @@ Public Class CupomSaidaTests
         Assert.Equal(4D, CupomSaida_Numero("SELECT LucroBruto FROM Movimento WHERE OrigemNum=2"))
         Assert.Equal(11.2D, CupomSaida_Numero("SELECT LucroBruto FROM Item WHERE CodItem='001'"))
         Assert.Equal(10D, CupomSaida_Numero("SELECT ValorCupom FROM Cupom WHERE IdCupom=2"))
+        Assert.Equal("Cliente Preferencial", CStr(CupomSaida_Consulta("SELECT ClienteCupom FROM Cupom WHERE IdCupom=2")))
     End Sub
 
     <Fact>
@@ -154,12 +155,14 @@ Public Class CupomSaidaTests
         Assert.Equal("45,00", v.lblSubTotal.Text)
         Assert.Equal("40,50", v.lblTotalCupom.Text)
         Assert.True(v.rbOutra.Checked)
+        Assert.Equal("Maria", v.txtCliente.Text)
         Assert.False(v.pnlCupom.Enabled)
     End Sub
 
     <Fact>
     Public Sub AbrirF2Editar_AlteraEExcluiLinhaNoEstoqueENoTotal()
         Dim c As frmCupom = CupomSaida_VendaComDesconto()
+        Dim cliente As String = Nothing
         AoAbrirModal = Sub(f As Form)
                            If TypeOf f Is frmCupomAbrir Then
                                Dim a As frmCupomAbrir = DirectCast(f, frmCupomAbrir)
@@ -168,6 +171,7 @@ Public Class CupomSaidaTests
                                a.btnEditar.PerformClick()
                            ElseIf TypeOf f Is frmCupomEditar Then
                                Dim ed As frmCupomEditar = DirectCast(f, frmCupomEditar)
+                               cliente = ed.txtCliente.Text
                                ' Rows as the query gives them: find 001 (2 units) and 002.
                                Dim i001 As Integer = If(ed.dgvCupom.Rows(0).Cells(1).Value.ToString.Trim = "001", 0, 1)
                                ed.dgvCupom.CurrentCell = ed.dgvCupom.Rows(i001).Cells(1)
@@ -182,6 +186,7 @@ Public Class CupomSaidaTests
                        End Sub
         c.tstAbrir.PerformClick()
         Application.DoEvents()
+        Assert.Equal("Maria", cliente)
         ' The receipt form closed for the editor is not loaded again afterwards.
         Assert.True(c.IsDisposed)
         Assert.Null(c.dgvCupom.DataSource)
@@ -246,11 +251,13 @@ Public Class CupomSaidaTests
     Public Sub ConfigurarF7_GravaEReleImpressoraLarguraEFonte()
         Dim c As frmCupom = CupomSaida_Novo()
         CupomSaida_Item(c, "001", "1")
+        Dim usavel As Boolean
         AoAbrirModal = Sub(f As Form)
                            Dim p As frmConfigPrint = DirectCast(f, frmConfigPrint)
                            p.rbFiscal.PerformClick()
-                           p.rb70.Checked = True
-                           p.rb8.Checked = True
+                           usavel = p.pnlPrint.Enabled
+                           p.rb70.PerformClick()
+                           p.rb8.PerformClick()
                            p.btnSalvar.PerformClick()
                            p.Close()
                        End Sub
@@ -259,9 +266,19 @@ Public Class CupomSaidaTests
         prnPrinter = "Normal" : prnLarguraPapel = 56 : prnFonte = 6
         arrConfig = File.ReadAllLines(Path.Combine(Application.StartupPath, "ecuConfig.txt"))
         GetType(frm_Main2).GetMethod("Ler_arrConfig_UpdateVariaveis", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Global.EstoqueCupom.My.MyProject.Forms.frm_Main2, Nothing)
+        Assert.True(usavel)
         Assert.Equal("Fiscal", prnPrinter)
         Assert.Equal(70, prnLarguraPapel)
         Assert.Equal(8, prnFonte)
+    End Sub
+
+    <Fact>
+    Public Sub AbrirCupomSemCupons_AvisaEOProgramaSegue()
+        CupomSaida_DescartarModais()
+        IniciarPrograma()
+        Global.EstoqueCupom.My.MyProject.Forms.frm_Main2.tstAbrirCupomS.PerformClick()
+        Global.EstoqueCupom.My.MyProject.Forms.frm_Main2.tstAbrirCupomE.PerformClick()
+        Assert.Equal(2, Mensagens.FindAll(Function(m) m = "Sem movimento...: Não há cupons cadastrados.").Count)
     End Sub
 
 End Class
