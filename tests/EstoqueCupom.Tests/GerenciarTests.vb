@@ -298,6 +298,7 @@ Public Class GerenciarTests
         Dim e As frmCupomE = EntradaNovoCupom()
         EntradaLancar(e, "10001", 5)
         e.tstFinalizar.PerformClick()
+        e.Close()
         Global.EstoqueCupom.My.MyProject.Forms.frm_Main2.tstNovoCupomS.PerformClick()
         Dim c As frmCupom = Application.OpenForms.OfType(Of frmCupom)().Last()
         For Each q As String In {"2", "3"}
