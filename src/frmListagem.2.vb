@@ -76,7 +76,21 @@ Partial Public Class frmListagem
         maxPagesTall = pages.Count \ maxPagesWide
     End Sub
 
+    ''' <summary>
+    ''' Under Mono a printed page places text in points but lines in hundredths of an inch, the
+    ''' unit the listings (and their preview) draw in. Printing in points scaled to hundredths of
+    ''' an inch puts text and lines together; the preview is left as it is. Every page of a job
+    ''' gets the same Graphics, so the scale is set anew, not added to.
+    ''' </summary>
+    Private Sub ImprimirEmCentesimos(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+        If CType(sender, System.Drawing.Printing.PrintDocument).PrintController.IsPreview Then Exit Sub
+        e.Graphics.PageUnit = GraphicsUnit.Point
+        e.Graphics.ResetTransform()
+        e.Graphics.ScaleTransform(0.72F, 0.72F)
+    End Sub
+
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        ImprimirEmCentesimos(sender, e)
 
         Static pageNumber As Integer = 1
 

@@ -429,6 +429,7 @@ Partial Public Class frmListagem
     End Sub
 
     Private Sub PrintDocument2_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument2.PrintPage
+        ImprimirEmCentesimos(sender, e)
 
 
         ' The header shows the current page against pages.Count, which counts every slice of every

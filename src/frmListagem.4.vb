@@ -129,6 +129,7 @@ Partial Public Class frmListagem
     End Sub
 
     Private Sub PrintDocument3_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument3.PrintPage
+        ImprimirEmCentesimos(sender, e)
         ' These Static values survive between PrintPage calls. Each call prints one page starting
         ' at currentPage and returns with HasMorePages set. Both are reset after the last page so
         ' the next print job starts at page 1.

@@ -185,6 +185,7 @@ Partial Public Class frmListagem
 
     Private Sub PrintDocument4_PrintPage(ByVal sender As Object, _
      ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument4.PrintPage
+        ImprimirEmCentesimos(sender, e)
 
         ' The total shown as "Pág. n/total" is the number of entries in pages, counting every
         ' horizontal slice as its own sheet.

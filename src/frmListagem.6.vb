@@ -24,6 +24,7 @@ Partial Public Class frmListagem
     ' Define variables required to manage multiple pages of printing in the
     ' datagridview's printing event handler
     Private Sub PrintDocument5_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument5.PrintPage
+        ImprimirEmCentesimos(sender, e)
 
         ' Begin the page with the header cell (take into account the header width)
 

@@ -96,6 +96,28 @@ Public Class ListagemTests
         Assert.True(tinta > 0, "página em branco")
     End Sub
 
+    ''' <summary>
+    ''' Imprimir to the PDF printer (README): the text of the PDF it leaves in ~/PDF, as pdftotext
+    ''' -layout reads it, once the file is whole (at most 30 s).
+    ''' </summary>
+    Private Function ImprimirEmPdf(ByVal f As frmListagem) As String
+        Dim pasta As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Directory.CreateDirectory(pasta)
+        Dim antes As String() = Directory.GetFiles(pasta)
+        f.btnPrint.PerformClick()
+        For espera As Integer = 1 To 150
+            Threading.Thread.Sleep(200)
+            For Each pdf As String In Directory.GetFiles(pasta).Except(antes)
+                If Not File.ReadAllText(pdf).TrimEnd().EndsWith("%%EOF") Then Continue For
+                Dim p As Diagnostics.Process = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("pdftotext", "-layout """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                Dim texto As String = p.StandardOutput.ReadToEnd()
+                p.WaitForExit()
+                Return texto
+            Next
+        Next
+        Throw New TimeoutException("Nenhum PDF novo em " & pasta)
+    End Function
+
     <Fact>
     Public Sub Listagem_AbreDoMenuListagens()
         IniciarPrograma()
@@ -236,6 +258,14 @@ Public Class ListagemTests
         f.PrintDocument5.PrintController = controlador
         f.btnPrint.PerformClick()
         Assert.NotEmpty(controlador.GetPreviewPageInfo())
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Listagem_Imprimir_ImprimeOTextoDasCelulas()
+        Dim f As frmListagem = AbrirListagemComDados()
+        f.tstES.PerformClick()
+        Assert.Contains("Caneta azul", ImprimirEmPdf(f))
         f.Close()
     End Sub
 
