@@ -18,10 +18,10 @@ Partial Public Class frmListagem
 
         Dim page As Integer = 0
         pages.Add(page, New pageDetails)
-        Dim pageCols As Integer = 1
-        Dim pageWidth As Integer = 0
+        Dim pageCols As Integer = 0
+        Dim pageWidth As Integer = dgvPrint.RowHeadersWidth
 
-        For col As Integer = 1 To dgvPrint.Columns.Count - 1
+        For col As Integer = 0 To dgvPrint.Columns.Count - 1
             If pageWidth + dgvPrint.Columns(col).Width < vWidth Then
                 pageWidth += dgvPrint.Columns(col).Width
                 pageCols += 1

@@ -318,11 +318,11 @@ Partial Public Class frmListagem
         ' first page
         Dim page As Integer = 0
         pages.Add(page, New pageDetails)
-        Dim pageCols As Integer = 1
-        Dim pageWidth As Integer = 0
+        Dim pageCols As Integer = 0
+        Dim pageWidth As Integer = dgvPrint.RowHeadersWidth
 
-        ' add the rest of the columns
-        For col As Integer = 1 To dgvPrint.Columns.Count - 1
+        ' add the columns
+        For col As Integer = 0 To dgvPrint.Columns.Count - 1
 
             If pageWidth + dgvPrint.Columns(col).Width < vWidth Then ' still fits
                 pageWidth += dgvPrint.Columns(col).Width

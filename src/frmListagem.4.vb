@@ -52,13 +52,11 @@ Partial Public Class frmListagem
         pages.Add(pageNumber, New pageDetails())
 
         ' calculate page dimensions
-        pageWidth = 1
-        colStart = 0
+        pageWidth = 0
+        colStart = DgvPrint.RowHeadersWidth
 
-        ' Column 0 always goes on the first page, because pageWidth starts at 1 and the loop
-        ' starts at column 1. With a single column the loop does not run, and page 0 keeps columns
-        ' = 0.
-        For col As Integer = 1 To DgvPrint.Columns.Count - 1
+        ' The first page counts the row-header width and column 0, as PrintPage draws them.
+        For col As Integer = 0 To DgvPrint.Columns.Count - 1
             If (colStart + DgvPrint.Columns(col).Width) < availableWidth Then
                 colStart = colStart + DgvPrint.Columns(col).Width
                 pageWidth = pageWidth + 1

@@ -50,12 +50,10 @@ Partial Public Class frmListagem
         Dim intPageCount As Integer = 0
         pages.Add(intPageCount, New pageDetails)
 
-        Dim pagecols As Integer = 1
-        Dim pagewidth As Integer = 0
+        Dim pagecols As Integer = 0
+        Dim pagewidth As Integer = dgvPrint.RowHeadersWidth
 
-        ' Column 0 starts counted in pagecols = 1 but its width is not added to pagewidth. With a
-        ' single column the loop never runs and page 0 keeps columns = 0.
-        For colCount As Integer = 1 To dgvPrint.Columns.Count - 1
+        For colCount As Integer = 0 To dgvPrint.Columns.Count - 1
 
             'increment col counter if the next column will still fit on the page
             If pagewidth + dgvPrint.Columns(colCount).Width < printableWidth Then
@@ -384,10 +382,10 @@ Partial Public Class frmListagem
         Dim intPageCount As Integer = 0
         pages.Add(intPageCount, New pageDetails)
 
-        Dim pagecols As Integer = 1
-        Dim pagewidth As Integer = 0
+        Dim pagecols As Integer = 0
+        Dim pagewidth As Integer = dgvPrint.RowHeadersWidth
 
-        For colCount As Integer = 1 To dgvPrint.Columns.Count - 1
+        For colCount As Integer = 0 To dgvPrint.Columns.Count - 1
 
             'increment col counter if the next column will still fit on the page
             If pagewidth + dgvPrint.Columns(colCount).Width < printableWidth Then

@@ -269,4 +269,12 @@ Public Class ListagemTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub Listagem_Imprimir_Itens_NenhumaPaginaCortaOFornecedor()
+        Dim f As frmListagem = AbrirListagemComDados()
+        f.tstItem.PerformClick()
+        Assert.Contains("Distribuidora Sol", ImprimirEmPdf(f))
+        f.Close()
+    End Sub
+
 End Class
