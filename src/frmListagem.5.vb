@@ -50,12 +50,10 @@ Partial Public Class frmListagem
         Dim intPageCount As Integer = 0
         pages.Add(intPageCount, New pageDetails)
 
-        Dim pagecols As Integer = 1
-        Dim pagewidth As Integer = 0
+        Dim pagecols As Integer = 0
+        Dim pagewidth As Integer = dgvPrint.RowHeadersWidth
 
-        ' Column 0 starts counted in pagecols = 1 but its width is not added to pagewidth. With a
-        ' single column the loop never runs and page 0 keeps columns = 0.
-        For colCount As Integer = 1 To dgvPrint.Columns.Count - 1
+        For colCount As Integer = 0 To dgvPrint.Columns.Count - 1
 
             'increment col counter if the next column will still fit on the page
             If pagewidth + dgvPrint.Columns(colCount).Width < printableWidth Then
@@ -185,6 +183,7 @@ Partial Public Class frmListagem
 
     Private Sub PrintDocument4_PrintPage(ByVal sender As Object, _
      ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument4.PrintPage
+        ImprimirEmCentesimos(sender, e)
 
         ' The total shown as "Pág. n/total" is the number of entries in pages, counting every
         ' horizontal slice as its own sheet.
@@ -383,10 +382,10 @@ Partial Public Class frmListagem
         Dim intPageCount As Integer = 0
         pages.Add(intPageCount, New pageDetails)
 
-        Dim pagecols As Integer = 1
-        Dim pagewidth As Integer = 0
+        Dim pagecols As Integer = 0
+        Dim pagewidth As Integer = dgvPrint.RowHeadersWidth
 
-        For colCount As Integer = 1 To dgvPrint.Columns.Count - 1
+        For colCount As Integer = 0 To dgvPrint.Columns.Count - 1
 
             'increment col counter if the next column will still fit on the page
             If pagewidth + dgvPrint.Columns(colCount).Width < printableWidth Then
