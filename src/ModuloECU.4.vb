@@ -366,23 +366,25 @@ Partial Module ModuloECU
 
     Public Sub ThreadAguardeSub()
         ' The bar runs its own message loop on this thread, as ShowDialog does on Windows without
-        ' disabling the other threads' forms (Mono's would stay disabled after the Abort), and is
-        ' taken down by the caller's Abort.
-        Try
-            Application.Run(frmBar)
-        Catch ex As ThreadAbortException
-            frmBar.Dispose()
-        End Try
-        If ThreadAguarde Is Thread.CurrentThread Then
-            ThreadAguarde.Join()
-        End If
-        fimBar = False
-        ThreadAguarde.Start()
-        Try
-            ThreadAguarde.Abort()
-        Catch ex As Exception
+        ' disabling the other threads' forms (Mono's would stay disabled under a modal bar), and
+        ' the thread ends when the bar is closed, by its Cancelar or by PararAguarde.
+        Application.Run(frmBar)
+    End Sub
 
-        End Try
+    ''' <summary>
+    ''' Closes the wait bar on its own thread, once it is shown, and waits for that thread to end.
+    ''' An abort would land in the middle of the bar's drawing and break Mono's windows.
+    ''' </summary>
+    Public Sub PararAguarde()
+        Do While ThreadAguarde.IsAlive
+            Dim bar As Form = Application.OpenForms("frmBar")
+            If bar IsNot Nothing AndAlso bar.IsHandleCreated Then
+                bar.BeginInvoke(New MethodInvoker(AddressOf bar.Close))
+                ThreadAguarde.Join()
+            Else
+                Thread.Sleep(10)
+            End If
+        Loop
     End Sub
 
 

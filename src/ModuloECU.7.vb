@@ -485,7 +485,7 @@ Partial Module ModuloECU
             If fimBar = True Then
 
                 Try
-                    ThreadAguarde.Abort()
+                    PararAguarde()
 
                 Catch ex As Exception
 

@@ -164,7 +164,7 @@ Partial Public Class frmItemEstoque
 
         ' Any exception from stopping the wait thread is ignored.
         Try
-            ThreadAguarde.Abort()
+            PararAguarde()
         Catch ex As Exception
         End Try
 

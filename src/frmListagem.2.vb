@@ -371,7 +371,7 @@ Partial Public Class frmListagem
         Try
             ' Any exception from stopping the wait thread is ignored so that the listing still
             ' shows.
-            ModuloECU.ThreadAguarde.Abort()
+            ModuloECU.PararAguarde()
         Catch ex As Exception
         End Try
     End Sub

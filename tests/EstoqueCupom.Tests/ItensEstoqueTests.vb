@@ -105,6 +105,16 @@ Public Class ItensEstoqueTests
     End Sub
 
     <Fact>
+    Public Sub Item_AoAbrir_BarraDeEsperaFechaSemAbortarSuaThread()
+        ItensIniciar()
+        Dim f = Global.EstoqueCupom.My.MyProject.Forms.frmItemEstoque
+        f.Show()
+        ' Ended by itself once the bar closed, not aborted in the middle of its drawing.
+        Assert.Equal(Threading.ThreadState.Stopped, ThreadAguarde.ThreadState)
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Item_EstoqueMaximo_DobroDoMinimo()
         ItensIniciar()
         ItensSql("INSERT INTO Item (CodItem, NomeItem, VUItem, IdUnidade, EstoqueAtual) VALUES ('1', 'Agua', 2, 1, 0)")
