@@ -43,7 +43,7 @@ Partial Public Class frmListagem
         maxPagesWide = pages.Keys.Max + 1
 
         Dim masterPageNo As Integer = 0
-        Dim pageHeight As Integer = dgvPrint.ColumnHeadersHeight
+        Dim pageHeight As Integer = AlturaAcimaDasLinhas()
         Dim pageRows As Integer = 0
 
         For row As Integer = 0 To dgvPrint.Rows.Count - 2 'Last Datarow Is -1 + RowHeaderRow - 1
@@ -59,7 +59,7 @@ Partial Public Class frmListagem
                 For col As Integer = 0 To maxPagesWide - 1
                     pages.Add(masterPageNo + col, New pageDetails With {.columns = pages(col).columns, .rows = 0, .startCol = pages(col).startCol, .startRow = row})
                 Next
-                pageHeight = dgvPrint.ColumnHeadersHeight + dgvPrint.Rows(row).Height
+                pageHeight = AlturaAcimaDasLinhas() + dgvPrint.Rows(row).Height
                 pageRows = 1
             End If
 
@@ -88,6 +88,12 @@ Partial Public Class frmListagem
         e.Graphics.ResetTransform()
         e.Graphics.ScaleTransform(0.72F, 0.72F)
     End Sub
+
+    ' Height that each PrintPage draws above the first row: the "Empresa ... Pág." line at 20, 5
+    ' below it the list's title, then the column headers.
+    Private Function AlturaAcimaDasLinhas() As Integer
+        Return 25 + Label6.Height + Label4.Height + dgvPrint.ColumnHeadersHeight
+    End Function
 
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         ImprimirEmCentesimos(sender, e)

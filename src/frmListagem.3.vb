@@ -354,14 +354,14 @@ Partial Public Class frmListagem
         Dim pageHeight As Integer = 0
         Dim pageRows As Integer = 0
 
-        pageHeight = dgvPrint.ColumnHeadersHeight
+        pageHeight = AlturaAcimaDasLinhas()
 
         ' The loop stops one row short of the grid's last row, as the trailing comment states, so
         ' rows past Count - 2 never reach any page.
         For row As Integer = 0 To dgvPrint.Rows.Count - 2 'Last Datarow Is -1 + RowHeaderRow - 1
 
-            ' A band ends when the next row would pass vHeight. The column header height is
-            ' counted at the top of each band because PrintPage redraws the headers on every page.
+            ' A band ends when the next row would pass vHeight. The heading and column header
+            ' height is counted at the top of each band because PrintPage redraws them on every page.
             If pageHeight + dgvPrint.Rows(row).Height < vHeight Then ' still fits
 
                 pageHeight += dgvPrint.Rows(row).Height
@@ -400,7 +400,7 @@ Partial Public Class frmListagem
                                                                         .startRow = row})
                 Next
 
-                pageHeight = dgvPrint.ColumnHeadersHeight + dgvPrint.Rows(row).Height
+                pageHeight = AlturaAcimaDasLinhas() + dgvPrint.Rows(row).Height
                 pageRows = 1
 
             End If

@@ -84,7 +84,7 @@ Partial Public Class frmListagem
         maxPagesWide = pages.Keys.Max + 1 'Passa p/ a próxima página da largura
 
         pageNumber = 0
-        pageHeight = DgvPrint.ColumnHeadersHeight
+        pageHeight = AlturaAcimaDasLinhas()
         rowStart = 0
         ' The loop stops at Rows.Count - 2, so the last grid row is left out of the page map. With
         ' one row or fewer the loop does not run, and every page keeps rows = 0.
@@ -109,7 +109,7 @@ Partial Public Class frmListagem
                 Next
                 ' The row that overflowed opens the new page, so the height restarts at the header
                 ' plus that row, and rowStart is 1.
-                pageHeight = DgvPrint.ColumnHeadersHeight + DgvPrint.Rows(row).Height
+                pageHeight = AlturaAcimaDasLinhas() + DgvPrint.Rows(row).Height
                 rowStart = 1
             End If
 

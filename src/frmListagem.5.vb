@@ -101,7 +101,7 @@ Partial Public Class frmListagem
 
         Dim intPageCount3 As Integer = 0
         Dim intRowCount As Integer = 0
-        Dim intPageFullHeight As Integer = dgvPrint.ColumnHeadersHeight
+        Dim intPageFullHeight As Integer = AlturaAcimaDasLinhas()
 
         ' Row layout stops at Rows.Count - 2, so the last grid row is never placed on any page.
         ' With one row or fewer the loop never runs and every page keeps rows = 0.
@@ -152,7 +152,7 @@ Partial Public Class frmListagem
 
                 ' The overflowing row is already counted on the new band, hence height = header +
                 ' that row and a row count of 1.
-                intPageFullHeight = dgvPrint.ColumnHeadersHeight + _
+                intPageFullHeight = AlturaAcimaDasLinhas() + _
                  dgvPrint.Rows(intPageFullCount).Height
                 intRowCount = 1
 
@@ -429,7 +429,7 @@ Partial Public Class frmListagem
 
         Dim intPageCount3 As Integer = 0
         Dim intRowCount As Integer = 0
-        Dim intPageFullHeight As Integer = dgvPrint.ColumnHeadersHeight
+        Dim intPageFullHeight As Integer = AlturaAcimaDasLinhas()
 
         For intPageFullCount As Integer = 0 To dgvPrint.Rows.Count - 2
 
@@ -470,7 +470,7 @@ Partial Public Class frmListagem
 
                 Next
 
-                intPageFullHeight = dgvPrint.ColumnHeadersHeight + _
+                intPageFullHeight = AlturaAcimaDasLinhas() + _
                  dgvPrint.Rows(intPageFullCount).Height
                 intRowCount = 1
 

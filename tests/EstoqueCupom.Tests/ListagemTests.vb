@@ -277,4 +277,25 @@ Public Class ListagemTests
         f.Close()
     End Sub
 
+    <Fact>
+    Public Sub Listagem_Imprimir_ListaDeVariasPaginas_NenhumaLinhaSePerdeNaQuebra()
+        Dim f As frmListagem = AbrirListagemComDados()
+        Using cn As New FbConnection(myConexaoF.ConnectionString)
+            cn.Open()
+            For n As Integer = 1 To 70
+                Using cmd As New FbCommand("INSERT INTO Item (CodItem, NomeItem, VUItem, DiaItem, IdUnidade, Armazenamento, TempoCobertura, EstoqueMinimo, EstoqueMaximo, LucroBruto, VUentrada, EstoqueAtual) VALUES (@cod, @nome, 1, CURRENT_TIMESTAMP, 1, 'P1', 30, 1, 2, 0, 1, 1)", cn)
+                    cmd.Parameters.AddWithValue("@cod", "K" & n.ToString("00"))
+                    cmd.Parameters.AddWithValue("@nome", "Produto " & n.ToString("00"))
+                    cmd.ExecuteNonQuery()
+                End Using
+            Next
+        End Using
+        f.tstItem.PerformClick()
+        Dim texto As String = ImprimirEmPdf(f)
+        For n As Integer = 1 To 70
+            Assert.Contains("Produto " & n.ToString("00"), texto)
+        Next
+        f.Close()
+    End Sub
+
 End Class
