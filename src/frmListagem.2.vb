@@ -299,9 +299,13 @@ Partial Public Class frmListagem
 
     Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
         PrintDialog1.Document = DocumentoDaListagem()
+        ' Mono's print dialog leaves its own controller on the document, through which a later
+        ' Visualizar would print again and show no page; Visualizar needs the one it had.
+        Dim controlador As System.Drawing.Printing.PrintController = PrintDialog1.Document.PrintController
         If PrintDialog1.ShowDialog() = DialogResult.OK Then
             PrintDialog1.Document.Print()
         End If
+        PrintDialog1.Document.PrintController = controlador
     End Sub
 
     Private Sub frmListagem_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing

@@ -262,6 +262,18 @@ Public Class ListagemTests
     End Sub
 
     <Fact>
+    Public Sub Listagem_Visualizar_DepoisDeImprimir_SoMostraNaoImprimeDeNovo()
+        Dim f As frmListagem = AbrirListagemComDados()
+        f.tstUnidade.PerformClick()
+        ImprimirEmPdf(f)
+        Dim trabalhos As Func(Of String) = Function() Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("lpstat", "-W all -o") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
+        Dim antes As String = trabalhos()
+        VisualizarListagem(f)
+        Assert.Equal(antes, trabalhos())
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub Listagem_Imprimir_ImprimeOTextoDasCelulas()
         Dim f As frmListagem = AbrirListagemComDados()
         f.tstES.PerformClick()
