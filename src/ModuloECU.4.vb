@@ -367,8 +367,10 @@ Partial Module ModuloECU
     Public Sub ThreadAguardeSub()
         ' The bar runs its own message loop on this thread, as ShowDialog does on Windows without
         ' disabling the other threads' forms (Mono's would stay disabled under a modal bar), and
-        ' the thread ends when the bar is closed, by its Cancelar or by PararAguarde.
+        ' the thread ends when the bar is closed, by its Cancelar or by PararAguarde. The Cancelar
+        ' is then cleared, so it doesn't stop a later task.
         Application.Run(frmBar)
+        fimBar = False
     End Sub
 
     ''' <summary>
