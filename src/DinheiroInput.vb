@@ -12,7 +12,7 @@ Public Class DinheiroInput
 
         Get
 
-            Return Integer.Parse(Me.Text)
+            Return Integer.Parse(RetiraFormatacao(Me.Text))
 
         End Get
 
@@ -32,7 +32,7 @@ Public Class DinheiroInput
 
     Protected Overrides Sub OnMouseClick(ByVal e As System.Windows.Forms.MouseEventArgs)
 
-        MyBase.OnClick(e)
+        MyBase.OnMouseClick(e)
 
         ' Setting the caret past the end puts it at the end, so digits are always added on the
         ' right.
