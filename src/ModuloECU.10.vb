@@ -38,7 +38,7 @@ Partial Module ModuloECU
                 Dim objCommand As FirebirdSql.Data.FirebirdClient.FbCommand
                 Dim strSQL As String = "UPDATE Gerente SET  Rentabilidade=parRentabilidade, " & _
                 " EstMinimoCalculado=parEstoqueMinimo, GiroEstoque=parGiro, DiaGerente=parDia " & _
-                "WHERE IdGerente=parIdGerente, DiaGerente=parDia"
+                "WHERE IdGerente=parIdGerente"
 
                 objCommand = New FirebirdSql.Data.FirebirdClient.FbCommand(strSQL, myConexaoF)
 
@@ -226,9 +226,9 @@ Partial Module ModuloECU
 
                     Dim row_new As DataRow = dSetLucroBruto.Tables(0).NewRow
 
-                    row_new(1) = IdItemX
-                    row_new(2) = lucro_menosDislucro
-                    row_new(3) = utDia
+                    row_new(utDia.Month) = lucro_menosDislucro
+                    row_new(13) = IdItemX
+                    row_new(14) = lucro_menosDislucro
                     dSetLucroBruto.Tables(0).Rows.Add(row_new)
                 Else
                     currentRentabilidade = 0
@@ -514,11 +514,11 @@ Partial Module ModuloECU
 
             'valor unitario
             indexSub = 0
-            indexSub = GetIndex_em_dSetSub(dSetSub_Lucro, utDia)
+            indexSub = GetIndex_em_dSetSub(dSetSub_IVU, utDia)
             If indexSub = -1 Then
                 valorVUsemValor = 0.0
             Else
-                valorVUsemValor = CSng(dSetSub_Lucro.Tables(0).Rows(indexSub)(2))
+                valorVUsemValor = CSng(dSetSub_IVU.Tables(0).Rows(indexSub)(2))
             End If
 
             ' With no unit value found, or a zero one, the movement adds 0 rather than counting
@@ -794,7 +794,9 @@ Partial Module ModuloECU
             (dSetMovimentoG, "movimentoG")
 
         Catch ex As Exception
-
+            MsgBox _
+        ("Erro na operação.O sistema retornou: -Preencher_dSetMovimento_Gerente- " & vbCrLf & _
+         ex.Message, MsgBoxStyle.Information, "ERRO...")
         Finally
             myConexaoF.Close()
         End Try
