@@ -296,6 +296,7 @@ Partial Module ModuloECU
             objAdaptadorF.SelectCommand = comandoSelect
             objAdaptadorF.Fill(dSetSumES, "sumES")
         Catch ex As Exception
+            MsgBox("Banco de dados com problemas. Veja na Ajuda como recuperar sua base dados." & vbNewLine & ex.Message, vbCritical, "ERRO ao acessar banco de dados")
             Return objRet
 
         Finally
