@@ -403,11 +403,11 @@ Partial Module ModuloECU
             Dim myCmd As FbCommand
             Dim strSql As String = String.Empty
 
-            strSql = "SELECT * FROM item WHERE IdItem=parIdItem"
+            strSql = "SELECT * FROM item WHERE IdItem=@parIdItem"
 
             myCmd = New FbCommand(strSql, myConexaoF)
             With myCmd.Parameters
-                .Add("parIdItem", FbDbType.Integer).Value = intIdItem
+                .Add("@parIdItem", FbDbType.Integer).Value = intIdItem
             End With
 
             objAdaptadorF.SelectCommand = myCmd
@@ -535,13 +535,13 @@ Partial Module ModuloECU
     ''' </summary>
     Public Sub InsertTable_ItemValorUnitario(ByVal IdItemCurrent As Integer, ByVal valorUnitE As Double, ByVal valorUnitS As Double, ByVal diaMovimento As DateTime)
         Dim myCmd As FbCommand
-        Dim strInsert As String = "INSERT INTO " & strItemValorUnitarioVersao & "  (IdItem, VUentrada, VUsaida, DiaVU) VALUES (parIdItemCurrent, parValorUnitE, parValorunitS, parDiaMovimento)"
+        Dim strInsert As String = "INSERT INTO " & strItemValorUnitarioVersao & "  (IdItem, VUentrada, VUsaida, DiaVU) VALUES (@parIdItemCurrent, @parValorUnitE, @parValorUnitS, @parDiaMovimento)"
         myCmd = New FbCommand(strInsert, myConexaoF)
         With myCmd.Parameters
-            .Add("parIdItemCurrent", FbDbType.Integer).Value = IdItemCurrent
-            .Add("parValorUnitE", FbDbType.Numeric).Value = valorUnitE
-            .Add("parValorUnitS", FbDbType.Numeric).Value = valorUnitS
-            .Add("parDiaMovimento", FbDbType.Date).Value = Now
+            .Add("@parIdItemCurrent", FbDbType.Integer).Value = IdItemCurrent
+            .Add("@parValorUnitE", FbDbType.Numeric).Value = valorUnitE
+            .Add("@parValorUnitS", FbDbType.Numeric).Value = valorUnitS
+            .Add("@parDiaMovimento", FbDbType.Date).Value = diaMovimento
         End With
         Try
             myConexaoF.Open()
@@ -563,11 +563,11 @@ Partial Module ModuloECU
         Dim myCmd As FbCommand
 
         Dim month As String = "M" & mes
-        Dim strInsert As String = "INSERT INTO " & strSumEntVersao & "  (" & month & ",IdItem) VALUES (parM, parIdItem)"
+        Dim strInsert As String = "INSERT INTO " & strSumEntVersao & "  (" & month & ",IdItem) VALUES (@parM, @parIdItem)"
         myCmd = New FbCommand(strInsert, myConexaoF)
         With myCmd.Parameters
-            .Add("parM", FbDbType.Numeric).Value = quantidade
-            .Add("parIdItem", FbDbType.Numeric).Value = IdItemEnt
+            .Add("@parM", FbDbType.Numeric).Value = quantidade
+            .Add("@parIdItem", FbDbType.Numeric).Value = IdItemEnt
         End With
 
         Try
@@ -588,11 +588,11 @@ Partial Module ModuloECU
         Dim myCmd As FbCommand
 
         Dim month As String = "M" & mes
-        Dim strInsert As String = "INSERT INTO " & strSumSaiVersao & "  (" & month & ",IdItem) VALUES (parM, parIdItem)"
+        Dim strInsert As String = "INSERT INTO " & strSumSaiVersao & "  (" & month & ",IdItem) VALUES (@parM, @parIdItem)"
         myCmd = New FbCommand(strInsert, myConexaoF)
         With myCmd.Parameters
-            .Add("parM", FbDbType.Numeric).Value = quantidade
-            .Add("parIdItem", FbDbType.Numeric).Value = IdItemSai
+            .Add("@parM", FbDbType.Numeric).Value = quantidade
+            .Add("@parIdItem", FbDbType.Numeric).Value = IdItemSai
         End With
 
         Try
@@ -623,7 +623,7 @@ Partial Module ModuloECU
         dView1 = dSetItemValorUnitario.Tables(0).DefaultView
 
         dtSub = New DataTable("dtSub")
-        dView1.RowFilter = "IdItem =" & Convert.ToString(intIdItem)
+        dView1.RowFilter = "IdItem =" & Convert.ToString(IdItemPesquisado)
         ' The sort is ascending by date, so the last row (intRows - 1) is the most recent price.
         dView1.Sort = "DiaVu"
 
@@ -661,11 +661,11 @@ Partial Module ModuloECU
 
         Try
             myConexaoF.Open()
-            Dim strSql As String = "SELECT TOP 1 VUentrada FROM " & strItemValorUnitarioVersao & " WHERE IdItem = parIdItem ORDER BY DiaVU DESC"
+            Dim strSql As String = "SELECT FIRST 1 VUentrada FROM " & strItemValorUnitarioVersao & " WHERE IdItem = @parIdItem ORDER BY DiaVU DESC"
 
             Dim myCmd As New FbCommand(strSql, myConexaoF)
             With myCmd.Parameters
-                .Add("parIdItem", FbDbType.Integer).Value = IdItemPesquisado
+                .Add("@parIdItem", FbDbType.Integer).Value = IdItemPesquisado
             End With
             objAdaptadorF.SelectCommand = myCmd
             objAdaptadorF.Fill(dSetT, "lastVU")
