@@ -130,6 +130,7 @@ Partial Module ModuloECU
                 EstoqueInicioMes = Convert.ToInt32(qtdEstoqueAnterior)
             End If
         Catch ex As Exception
+            Throw
         Finally
             myConexaoF.Close()
         End Try
@@ -166,6 +167,7 @@ Partial Module ModuloECU
             objAdaptadorF.Fill(dSetSumSaidaG, "sumSaiA")
 
         Catch ex As Exception
+            Throw
 
         Finally
             myConexaoF.Close()
@@ -185,6 +187,7 @@ Partial Module ModuloECU
             objAdaptadorF.Fill(dSetSumSaida, "sumSaiAnt")
 
         Catch ex As Exception
+            Throw
 
         Finally
             myConexaoF.Close()
@@ -202,6 +205,7 @@ Partial Module ModuloECU
             objAdaptadorF.Fill(dSetSumEntrada, "SumEntA")
 
         Catch ex As Exception
+            Throw
 
         Finally
             myConexaoF.Close()
@@ -221,6 +225,7 @@ Partial Module ModuloECU
             objAdaptadorF.Fill(dSetSumEntradaG, "SumEntAnt")
 
         Catch ex As Exception
+            Throw
 
         Finally
             myConexaoF.Close()
@@ -266,9 +271,8 @@ Partial Module ModuloECU
 
         ''****************************************
         If (1 = 1) Then
-            ' QtdVendidaTotal adds columns MesAnterior to 12 from both the previous-year exits and
-            ' dSetSumSaidaG. The month slots below take dSetSumSaidaG columns 1 to MesAtual
-            ' instead.
+            ' QtdVendidaTotal adds previous-year exit columns MesAnterior to 12 and dSetSumSaidaG
+            ' columns 1 to MesAtual, the same months as the slots below.
             Dim i As Integer
             If dSetSumSaida.Tables.Count > 0 Then
                 If dSetSumSaida.Tables(0).Rows.Count > 0 Then
@@ -283,7 +287,7 @@ Partial Module ModuloECU
             ''parte 2
             If dSetSumSaidaG.Tables.Count > 0 Then
                 If dSetSumSaidaG.Tables(0).Rows.Count > 0 Then
-                    For i = MesAnterior To 12
+                    For i = 1 To MesAtual
                         If dSetSumSaidaG.Tables(0).Rows(0)(i) Is DBNull.Value Or dSetSumSaidaG.Tables(0).Rows(0)(i) Is Nothing Then
                         Else
                             QtdVendidaTotal = QtdVendidaTotal + Convert.ToInt32(dSetSumSaidaG.Tables(0).Rows(0)(i))
