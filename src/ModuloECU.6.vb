@@ -339,10 +339,11 @@ Partial Module ModuloECU
         ' throw outside the Try.
         anoAnterior = Convert.ToInt32(strMovimentoVersao.Substring(9, 4))
         anoAnterior = anoAnterior - 1
-        sqlPrimeiroMesGER = "SELECT TOP 1 DatePart('m',[DiaMov]) FROM "
+        sqlPrimeiroMesGER = "SELECT FIRST 1 EXTRACT(MONTH FROM DiaMov) FROM "
         ' Movement tables are kept one per year, so the previous year's table name is built from
         ' the number.
         sqlPrimeiroMesGER += "Movimento" & anoAnterior
+        sqlPrimeiroMesGER += " ORDER BY DiaMov"
         cmdPrimeiroMesGER = New FbCommand(sqlPrimeiroMesGER, myConexaoF)
 
         Try
@@ -377,6 +378,7 @@ Partial Module ModuloECU
         Else
             total = 0
         End If
+        Return total
     End Function
 
     Public Function GetEstoqueMedio2(ByVal IdItemCurrent As Integer, ByVal mesInicial As Integer, ByVal mesFinal As Integer) As Integer
@@ -491,12 +493,12 @@ Partial Module ModuloECU
 
             ' When no starting stock is given, the first month with movement at or after
             ' mesInicial is looked up.
-            sql = "SELECT TOP 1 DatePart('m',[DiaMov])  FROM "
+            sql = "SELECT FIRST 1 EXTRACT(MONTH FROM DiaMov)  FROM "
             sql = sql + "Movimento" & anoX
-            sql += " WHERE DatePart('m',[DiaMov])>= parMes ORDER BY DiaMov"
+            sql += " WHERE EXTRACT(MONTH FROM DiaMov) >= @parMes ORDER BY DiaMov"
 
             cmd = New FbCommand(sql, myConexaoF)
-            cmd.Parameters.Add("parMes", FbDbType.Integer).Value = mesInicial
+            cmd.Parameters.Add("@parMes", FbDbType.Integer).Value = mesInicial
 
             Try
                 myConexaoF.Open()
@@ -560,9 +562,9 @@ Partial Module ModuloECU
 
 
         For I = 1 To mesFinal - mesInicial + 1 ' Item
-            If dsGSS.Tables(0).Rows(0).Item(I) Is DBNull.Value Or dsGSS.Tables(0).Rows(0).Item(I) Is Nothing Then
+            If dsGSS.Tables(0).Rows(0).Item(I + mesInicial - 1) Is DBNull.Value Or dsGSS.Tables(0).Rows(0).Item(I + mesInicial - 1) Is Nothing Then
             Else
-                Valores(I - 1) = Convert.ToInt32(dsGSS.Tables(0).Rows(0).Item(I))
+                Valores(I - 1) = Convert.ToInt32(dsGSS.Tables(0).Rows(0).Item(I + mesInicial - 1))
             End If
         Next I
         Return Valores
@@ -583,10 +585,10 @@ Partial Module ModuloECU
             ' the first matching row is used, and with no match the array stays all zeros.
             If IdItemX = Convert.ToInt32(dSetSumSaida.Tables(0).Rows(Q).Item(13)) Then
                 For M = 1 To mesFinal - mesInicial + 1 ' Item
-                    If dSetSumSaida.Tables(0).Rows(Q).Item(M) Is DBNull.Value Or dSetSumSaida.Tables(0).Rows(Q).Item(M) Is Nothing Then
+                    If dSetSumSaida.Tables(0).Rows(Q).Item(M + mesInicial - 1) Is DBNull.Value Or dSetSumSaida.Tables(0).Rows(Q).Item(M + mesInicial - 1) Is Nothing Then
                         Valores(M - 1) = 0
                     Else
-                        Valores(M - 1) = Convert.ToInt32(dSetSumSaida.Tables(0).Rows(Q).Item(M))
+                        Valores(M - 1) = Convert.ToInt32(dSetSumSaida.Tables(0).Rows(Q).Item(M + mesInicial - 1))
                     End If
                 Next M
                 Return Valores
@@ -637,9 +639,9 @@ Partial Module ModuloECU
 
 
         For I = 1 To mesFinal - mesInicial + 1 ' Item
-            If dsGSE.Tables(0).Rows(0).Item(I) Is DBNull.Value Or dsGSE.Tables(0).Rows(0).Item(I) Is Nothing Then
+            If dsGSE.Tables(0).Rows(0).Item(I + mesInicial - 1) Is DBNull.Value Or dsGSE.Tables(0).Rows(0).Item(I + mesInicial - 1) Is Nothing Then
             Else
-                Valores(I - 1) = Convert.ToInt32(dsGSE.Tables(0).Rows(0).Item(I))
+                Valores(I - 1) = Convert.ToInt32(dsGSE.Tables(0).Rows(0).Item(I + mesInicial - 1))
             End If
         Next I
 
@@ -661,10 +663,10 @@ Partial Module ModuloECU
         For Q = 0 To dSetSumEntrada.Tables(0).Rows.Count - 1
             If IdItemX = Convert.ToInt32(dSetSumEntrada.Tables(0).Rows(Q).Item(13)) Then
                 For M = 1 To mesFinal - mesInicial + 1 ' Item
-                    If dSetSumEntrada.Tables(0).Rows(Q).Item(M) Is DBNull.Value Or dSetSumEntrada.Tables(0).Rows(Q).Item(M) Is Nothing Then
+                    If dSetSumEntrada.Tables(0).Rows(Q).Item(M + mesInicial - 1) Is DBNull.Value Or dSetSumEntrada.Tables(0).Rows(Q).Item(M + mesInicial - 1) Is Nothing Then
                         Valores(M - 1) = 0
                     Else
-                        Valores(M - 1) = Convert.ToInt32(dSetSumEntrada.Tables(0).Rows(Q).Item(M))
+                        Valores(M - 1) = Convert.ToInt32(dSetSumEntrada.Tables(0).Rows(Q).Item(M + mesInicial - 1))
                     End If
                 Next M
                 Return Valores
