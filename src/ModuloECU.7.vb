@@ -23,6 +23,7 @@ Partial Module ModuloECU
             CodUnidade = Convert.ToString(objRes)
             Return CodUnidade
         Catch ex As Exception
+            MsgBox("Erro na base de dados. Não foi possível ler Banco de dados (Unidade). O sistema retornou: " & vbCrLf & ex.Message, MsgBoxStyle.Critical, "ERRO...")
             Return CodUnidade
         Finally
             myConexaoF.Close()
@@ -425,6 +426,7 @@ Partial Module ModuloECU
             objAdaptadorF.SelectCommand = cmdLucros
             objAdaptadorF.Fill(dSetLucroBruto, "lucroBruto")
         Catch ex As Exception
+            MsgBox("Erro na base de dados. Não foi possível ler Banco de dados (lucroBruto). O sistema retornou: " & vbCrLf & ex.Message, MsgBoxStyle.Critical, "ERRO...")
 
         Finally
             myConexaoF.Close()
@@ -467,6 +469,7 @@ Partial Module ModuloECU
             objAdaptadorF.SelectCommand = cmdItemValorUnitario
             objAdaptadorF.Fill(dSetItemValorUnitario, "itemValoUnitario")
         Catch ex As Exception
+            MsgBox("Erro na base de dados. Não foi possível ler Banco de dados (ItemValorUnitario). O sistema retornou: " & vbCrLf & ex.Message, MsgBoxStyle.Critical, "ERRO...")
 
         Finally
             myConexaoF.Close()
