@@ -242,20 +242,20 @@ Partial Module ModuloECU
             ' the If below.
             Integer.TryParse(dSetUpdate.Tables(0).Rows(i).Item(cnInext).ToString(), iQty)
 
-            ' On a failed parse Integer.TryParse writes 0, so the -1 default never survives it. An
-            ' unreadable IdItem becomes item 0 and still passes the IdItem >= 0 test below.
+            ' On a failed parse Integer.TryParse writes 0, so -1 is set again afterwards. An
+            ' unreadable IdItem then fails the IdItem >= 0 test below.
             Dim iIdItem As Integer = -1
-            Integer.TryParse(dSetUpdate.Tables(0).Rows(i).Item(1).ToString(), iIdItem)
+            If Not Integer.TryParse(dSetUpdate.Tables(0).Rows(i).Item(1).ToString(), iIdItem) Then iIdItem = -1
 
             dVelhoValorUnitario = 0 'Valor ainda NÃO conhecido
             ' Column 5 is used as the row's total sale value, because qty × entry unit price is
             ' subtracted from it, not from a per-unit figure.
             Double.TryParse(dSetUpdate.Tables(0).Rows(i).Item(5).ToString(), dVelhoValorUnitario)
 
-            ' DateTime.TryParse writes DateTime.MinValue on failure, so Now() is kept only while
-            ' the parse is never attempted. An unreadable date ends up as MinValue.
+            ' DateTime.TryParse writes DateTime.MinValue on failure, so Now() is set again after a
+            ' failed parse. An unreadable date ends up as the current time.
             dataDoLucroB = Now()
-            DateTime.TryParse(dSetUpdate.Tables(0).Rows(i).Item(4).ToString(), dataDoLucroB)
+            If Not DateTime.TryParse(dSetUpdate.Tables(0).Rows(i).Item(4).ToString(), dataDoLucroB) Then dataDoLucroB = Now()
             'Todo registro de Saída ou Entrada tem uma DATA associada____
 
             'ENTRADA OU SAÍDA?
@@ -530,7 +530,7 @@ Partial Module ModuloECU
     ''' <summary>
     ''' Loads, for each IdItem, the row with the highest IdVU from ItemValorUnitario plus
     ''' anoAnteriorX, ordered by IdItem. anoAnteriorX is concatenated into the table name. Any error
-    ''' is swallowed, leaving the dataset empty.
+    ''' is shown, leaving the dataset empty.
     ''' </summary>
     Public Sub PreencherDsetItemValorUnitario_Last(ByVal anoAnteriorX As String)
         '----Limpando o conteudoDataSet antes de iniciar as operações de alteração no mesmo
@@ -541,8 +541,12 @@ Partial Module ModuloECU
         End If
 
         Dim QtyMaisOUMenos As Integer
+        Dim abriuConexao As Boolean = False
         Try
-            myConexaoF.Open()
+            If myConexaoF.State <> ConnectionState.Open Then
+                myConexaoF.Open()
+                abriuConexao = True
+            End If
             Dim selectAll As String = String.Empty
             selectAll = "SELECT  ivu.* FROM "
             selectAll += "ItemValorUnitario" & anoAnteriorX
@@ -558,10 +562,12 @@ Partial Module ModuloECU
             QtyMaisOUMenos = dSetItemValorUnitario_Last.Tables(0).Rows.Count
 
         Catch ex As Exception
+            MsgBox("Erro na operação." &
+                            "O sistema retornou: -PreencherDsetItemValorUnitario_Last- " & vbNewLine & ex.Message, MsgBoxStyle.Information, "ERRO...")
         Finally
-            ' The connection is closed even when the fill fails, because this method opened it
+            ' The connection is closed, even when the fill fails, only when this method opened it
             ' itself.
-            myConexaoF.Close()
+            If abriuConexao Then myConexaoF.Close()
         End Try
     End Sub
 
