@@ -213,6 +213,8 @@ Partial Module ModuloECU
 
         Catch ex As Exception
 
+            MsgBox(ex.Message)
+
 
         Finally
 
@@ -244,6 +246,8 @@ Partial Module ModuloECU
 
 
         Catch ex As Exception
+
+            MsgBox(ex.Message)
 
 
         Finally
@@ -336,6 +340,7 @@ Partial Module ModuloECU
 
         If dSetItemValorUnitario.Tables(0).Rows.Count <= 0 Then
 
+            dSetIVU_UmItem.Clear()
             Exit Sub
 
         Else
@@ -424,6 +429,8 @@ Partial Module ModuloECU
             objAdaptadorF.Fill(dSetTotal, "sumSai")
 
         Catch ex As Exception
+
+            MsgBox(ex.Message)
 
         Finally
 
