@@ -309,6 +309,8 @@ Partial Module ModuloECU
 
 
         Catch ex As Exception
+            MsgBox("Erro no banco de dados. O sistema retornou -Obter_IdServerClient_FromServer-: " & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Erro...")
+            Return -1
         Finally
             myConexaoF.Close()
         End Try
