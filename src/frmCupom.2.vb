@@ -53,7 +53,7 @@ Partial Public Class frmCupom
             Return (True)
 
         Else
-            Exit Function
+            Return MyBase.ProcessTabKey(forward)
         End If
 
     End Function
@@ -321,9 +321,11 @@ Partial Public Class frmCupom
         '-------------------------------------------------------
         'Obter ID_NOVO_CUPOM
         Dim myID As Integer = 0
-        sql2 = "SELECT MAX(IdCupom)FROM Cupom"
+        sql2 = "SELECT MAX(IdCupom) FROM Cupom WHERE IdServerClient = @IdServerClient AND DiaCupom = @DiaCupom"
         '---------------------------------------------------
         comando2 = New FbCommand(sql2, myConexaoF)
+        comando2.Parameters.Add("@IdServerClient", FbDbType.Integer).Value = intHostNameId
+        comando2.Parameters.Add("@DiaCupom", FbDbType.TimeStamp).Value = dteTemp
         '--------------------------
         Try
             myConexaoF.Open()
