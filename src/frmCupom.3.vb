@@ -125,8 +125,9 @@ Partial Public Class frmCupom
 
         Try
             myConexaoF.Open()
-            strSQL = "SELECT * FROM Cupom WHERE IdCupom = parIdCupom"
+            strSQL = "SELECT * FROM Cupom WHERE IdCupom = @IdCupom"
             Dim objComandoSelect_dSetUMCupomsaida = New FbCommand(strSQL, myConexaoF)
+            objComandoSelect_dSetUMCupomsaida.Parameters.Add("@IdCupom", FbDbType.Integer).Value = IdCupomX
             objAdaptadorF.SelectCommand = objComandoSelect_dSetUMCupomsaida
             objAdaptadorF.Fill(dSetCupom)
             Preencher_dSetCupom_UmCupom_OLD = True
@@ -215,6 +216,27 @@ Partial Public Class frmCupom
             Exit Sub
         End If
 
+        ' The item table is created only while dSet_CupomItem has none; later sales reuse it.
+        If dSet_CupomItem.Tables.Count <= 0 Then
+            Dim strSQLx As String
+            Try
+                myConexaoF.Open()
+                strSQLx = String.Empty
+                strSQLx = "SELECT * FROM item WHERE IdItem=@IdItem"
+                Dim objComandoF = New FbCommand(strSQLx, myConexaoF)
+                ' IdItem = -50 is meant to match no item, so Fill creates an empty cupomItem table
+                ' carrying the item column layout.
+                objComandoF.Parameters.Add("@IdItem", FbDbType.Integer).Value = -50
+                objAdaptadorF.SelectCommand = objComandoF
+                objAdaptadorF.Fill(dSet_CupomItem, "cupomItem")
+            Catch ex As Exception
+                MsgBox("Erro... O sistema retornou: -btnSalvar-." & vbCrLf & ex.Message, MsgBoxStyle.Critical, "ERRO ao acessar banco de dados...")
+                Exit Sub
+            Finally
+                myConexaoF.Close()
+            End Try
+        End If
+
         ' CalcularDesconto and TotalizarCupom are called after decSubTotalCupom already includes
         ' this item.
         Me.decSubTotalCupom = Me.decSubTotalCupom + Convert.ToDecimal(dblValorTotal)
@@ -269,27 +291,6 @@ Partial Public Class frmCupom
         dgvCupom.DataSource = dSet_CupomUI.Tables(0)
         ConfigurarGridCupom()
         dgvCupom.ClearSelection()
-
-        ' The item table is created only while dSet_CupomItem has none; later sales reuse it.
-        If dSet_CupomItem.Tables.Count <= 0 Then
-            Dim strSQLx As String
-            Try
-                myConexaoF.Open()
-                strSQLx = String.Empty
-                strSQLx = "SELECT * FROM item WHERE IdItem=@IdItem"
-                Dim objComandoF = New FbCommand(strSQLx, myConexaoF)
-                ' IdItem = -50 is meant to match no item, so Fill creates an empty cupomItem table
-                ' carrying the item column layout.
-                objComandoF.Parameters.Add("@IdItem", FbDbType.Integer).Value = -50
-                objAdaptadorF.SelectCommand = objComandoF
-                objAdaptadorF.Fill(dSet_CupomItem, "cupomItem")
-            Catch ex As Exception
-                MsgBox("Erro... O sistema retornou: -btnSalvar-." & vbCrLf & ex.Message, MsgBoxStyle.Critical, "ERRO ao acessar banco de dados...")
-                Exit Sub
-            Finally
-                myConexaoF.Close()
-            End Try
-        End If
 
         Dim dSetItemBuscaCab As DataSet
         dSetItemBuscaCab = dSetItem.Clone
