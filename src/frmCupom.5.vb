@@ -61,7 +61,7 @@ Private Sub PrintDocumentCupom_PrintPage_Original(ByVal sender As Object, _
 
     strTextoLinha = strNomeEmpresa
     If strTextoLinha.Length > intLimiteTexto Then
-        strTextoLinha.Remove(intLimiteTexto, (strTextoLinha.Length - intLimiteTexto))
+        strTextoLinha = strTextoLinha.Remove(intLimiteTexto, (strTextoLinha.Length - intLimiteTexto))
     End If
 
     strLinha = strTextoLinha
@@ -137,6 +137,8 @@ Private Sub PrintDocumentCupom_PrintPage_Original(ByVal sender As Object, _
         End If
         If strCodProd.Length > 8 Then
             strCodProd = strCodProd.Substring(0, 8)
+        Else
+            strCodProd = strCodProd.PadRight(8)
         End If
 
         If Trim(strDescricao) = vbNullString Then
@@ -302,7 +304,7 @@ Private Sub PrintDocumentCupom_PrintPage_Original(ByVal sender As Object, _
     strValTotal = "Total Final... " & strValTotal
     If strValTotal.Length = intLimiteTexto Then
     ElseIf strValTotal.Length > intLimiteTexto Then
-        strValTotal = strValTotal.Remove(0, (strTextoFormatado01.Length - intLimiteTexto))
+        strValTotal = strValTotal.Remove(0, (strValTotal.Length - intLimiteTexto))
     Else
         strValTotal = strValTotal.PadLeft(intLimiteTexto)
     End If
