@@ -713,7 +713,7 @@ Partial Public Class frmCupom
         If StrFinal.Length = intPadEsq Then
             ' nada a fazer
         ElseIf StrFinal.Length > intPadEsq Then
-            StrFinal = StrFinal.Remove(0, StrFinal0.Length - intPadEsq)
+            StrFinal = StrFinal.Remove(0, StrFinal.Length - intPadEsq)
         Else
             StrFinal = StrFinal.PadLeft(intPadEsq)
         End If
@@ -736,6 +736,9 @@ Partial Public Class frmCupom
         e.Graphics.DrawString(strTraco, f, System.Drawing.Brushes.Black, 0, intAltura, FontFormat)
         intLinha = intLinha + 1
         intAltura = 0 + (intLinha * f.GetHeight)
+
+        FontFormat.Dispose()
+        f.Dispose()
 
     End Sub
 
