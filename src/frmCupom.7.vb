@@ -386,8 +386,8 @@ Partial Public Class frmCupom
     End Function
 
     ''' <summary>
-    ''' Returns -1 if the insert fails. Otherwise it returns the highest IdServerClient read after
-    ''' the insert, or -1 if that read fails.
+    ''' Returns -1 if the insert fails. Otherwise it returns the highest IdServerClient for that host
+    ''' name read after the insert, or -1 if that read fails.
     ''' </summary>
     Public Function Insert_NomeServerClient(ByVal hostNameX As String) As Integer
         Dim strParatransacao As String = "INSERT INTO ServerClient (NomeServerClient) VALUES (@NomeServerClient)"
@@ -403,8 +403,9 @@ Partial Public Class frmCupom
             Cursor.Current = Cursors.Default
         End Try
         Dim intNovoIDServerClient = 0
-        strParatransacao = "SELECT MAX(IdServerClient)FROM ServerClient"
+        strParatransacao = "SELECT MAX(IdServerClient)FROM ServerClient WHERE NomeServerClient=@NomeServerClient"
         Dim command2 = New FbCommand(strParatransacao, ModuloECU.myConexaoF)
+        command2.Parameters.Add("@NomeServerClient", FbDbType.VarChar, 30).Value = hostNameX
         Try
             ModuloECU.myConexaoF.Open()
             intNovoIDServerClient = Convert.ToInt32(command2.ExecuteScalar())
