@@ -54,11 +54,12 @@ Partial Public Class frmCupomE
         End Try
         '---------------------------------
         Dim intTempMaxId As Integer = 0
-        ' The new receipt's id is taken as the highest IdCupomEntrada, read in a second open and
-        ' close after the insert. Any read failure, including an empty table where MAX gives null,
-        ' returns -1, the same value the caller gets for a failed insert.
-        Dim strMaxTransacao As String = "SELECT MAX(IdCupomEntrada)FROM CupomEntrada"
+        ' The new receipt's id is taken as the highest IdCupomEntrada of this workstation, read in
+        ' a second open and close after the insert. Any read failure, including an empty table
+        ' where MAX gives null, returns -1, the same value the caller gets for a failed insert.
+        Dim strMaxTransacao As String = "SELECT MAX(IdCupomEntrada)FROM CupomEntrada WHERE IdServerClient=@IdServerClient"
         Dim myComm As New FbCommand(strMaxTransacao, myConexaoF)
+        myComm.Parameters.Add("@IdServerClient", FbDbType.Integer).Value = intTempIdPc
         Try
             '-----------------------------------------------------
             myConexaoF.Open()
@@ -431,8 +432,8 @@ Partial Public Class frmCupomE
         Else
         End If
 
-        ' The running subtotal is updated before any rows are added, and nothing here reverses it
-        ' if a later step exits early.
+        ' The running subtotal is updated before any rows are added, and is reversed if loading
+        ' the item schema fails.
         decSubTotalCupomEntrada = decSubTotalCupomEntrada + Convert.ToDecimal(douTotal)
         TotalizarCupomEntrada()
 
@@ -487,6 +488,10 @@ Partial Public Class frmCupomE
 
             Catch ex As Exception
                 MsgBox("Erro... O sistema retornou: -btnSalvar-." & vbCrLf & ex.Message, MsgBoxStyle.Critical, "ERRO ao acessar banco de dados...")
+                dSet_CupomEntradaInput.Tables(0).Rows.RemoveAt(0)
+                dSet_CupomEntradaUI.Tables(0).Rows.RemoveAt(0)
+                decSubTotalCupomEntrada = decSubTotalCupomEntrada - Convert.ToDecimal(douTotal)
+                TotalizarCupomEntrada()
                 Exit Sub
             Finally
                 myConexaoF.Close()
