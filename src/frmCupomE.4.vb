@@ -278,7 +278,7 @@ Partial Public Class frmCupomE
         strTotalFinalCupom = "Total Final... " & strTotalFinalCupom
         If strTotalFinalCupom.Length = lngTam Then
         ElseIf strTotalFinalCupom.Length > lngTam Then
-            strTotalFinalCupom = strTotalFinalCupom.Remove(0, strTotalGeralCupom.Length - lngTam)
+            strTotalFinalCupom = strTotalFinalCupom.Remove(0, strTotalFinalCupom.Length - lngTam)
         Else
             strTotalFinalCupom = strTotalFinalCupom.PadLeft(lngTam)
         End If
@@ -301,6 +301,8 @@ Partial Public Class frmCupomE
         theRectangle = New Rectangle(0, CheckPrint, PrintAreaWidth, ParagraphYMagin)
 
         e.Graphics.DrawString(strRodapeCupom, oFont, Brushes.Black, theRectangle)
+        x1.Dispose()
+        oFont.Dispose()
         '-------------------------------------------------------
 
     End Sub
