@@ -709,7 +709,7 @@ Partial Public Class frmCupomE
             'ok - nao fazer nada.
         Else
             If strTotalFinal.Length > nQtd Then
-                strTotalFinal = strTotalFinal.Remove(0, strTextoTotal.Length - nQtd)
+                strTotalFinal = strTotalFinal.Remove(0, strTotalFinal.Length - nQtd)
             Else
                 strTotalFinal = strTotalFinal.PadLeft(nQtd)
             End If
@@ -736,6 +736,7 @@ Partial Public Class frmCupomE
         'pula linha
         intContLinha = intContLinha + 1
         intRefYLinha = 0 + (intContLinha * prnFoInventario.GetHeight)
+        prnFoInventario.Dispose()
     End Sub
 
 End Class
