@@ -78,16 +78,16 @@ Partial Public Class frmCupomE
                 If intIdCupomEntrada = Convert.ToInt32(dSetCupomEntrada.Tables(0).Rows(i).Item(0)) Then
                     dteTemp = Convert.ToDateTime((dSetCupomEntrada.Tables(0).Rows(i).Item(2)))
                     ' 19 is the length of the formatted date with a two-digit hour, so the date
-                    ' ends at column 36. Space raises an error for a negative count, so this needs
-                    ' the label to be at most 17 characters. For example, "CupomEntrada: 42" is 16
+                    ' ends at column 36. A label longer than 17 characters gets no space, and the
+                    ' line runs past column 36. For example, "CupomEntrada: 42" is 16
                     ' characters and gets 1 space.
-                    cupom += Space(maxwidth - cupom.Length - 19) & Format(dteTemp, "dd/MM/yyyy H:mm:ss")
+                    cupom += Space(Math.Max(0, maxwidth - cupom.Length - 19)) & Format(dteTemp, "dd/MM/yyyy H:mm:ss")
                     Exit For
                 End If
             Next
         Else
             ' With no vouchers loaded, the current time is printed instead of the stored date.
-            cupom += Space(maxwidth - cupom.Length - 19) & Format(Now, "dd/MM/yyyy H:mm:ss")
+            cupom += Space(Math.Max(0, maxwidth - cupom.Length - 19)) & Format(Now, "dd/MM/yyyy H:mm:ss")
         End If
         Dim cliente = "Cliente especial"
 
