@@ -62,8 +62,8 @@ Partial Public Class frmCupomE
 
 
     ''' <summary>
-    ''' Returning True swallows Tab so the default focus move never runs; the path below is the only
-    ''' Tab navigation. The forward flag is ignored, so Shift+Tab behaves exactly like Tab.
+    ''' Returning True swallows Tab so the default focus move never runs; any other control falls
+    ''' back to the default Tab navigation. The forward flag is ignored, so Shift+Tab behaves exactly like Tab.
     ''' </summary>
     Protected Overrides Function ProcessTabKey(ByVal forward As Boolean) As Boolean
 
@@ -133,6 +133,8 @@ Partial Public Class frmCupomE
             Return True
 
         End If
+
+        Return MyBase.ProcessTabKey(forward)
 
 
 
