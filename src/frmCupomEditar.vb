@@ -283,6 +283,8 @@ Public Class frmCupomEditar
         txtValorTotal.Text = Format(decValorTotal, "###,###,##0.00")
 
         txtQuantidade.Text = dgvCupom.Rows(intRowIndex).Cells(4).Value.ToString
+        txtQuantidade.Enabled = True
+        txtValorUnitario.Enabled = True
         txtCodItem.Enabled = False
         tstCancelar.Enabled = True
         tstFinalizar.Enabled = True
@@ -549,11 +551,12 @@ Public Class frmCupomEditar
         '''''' Actualizar Cupom
         Dim strUpdateSaida As String
         ' The cupom value is lowered relative to the stored value, by the gross movement value.
-        ' The discount is left as it was.
-        strUpdateSaida = "UPDATE Cupom SET ValorCupom = ValorCupom - @ValorMovimento WHERE IdCupom=@IdCupom"
+        ' The discount is left as it was. Once no line remains, the cupom value is stored as zero.
+        strUpdateSaida = "UPDATE Cupom SET ValorCupom = CASE WHEN EXISTS (SELECT 1 FROM Movimento WHERE QuantS>0 AND IdOrigem=3 AND OrigemNum=@OrigemNum) THEN ValorCupom - @ValorMovimento ELSE 0 END WHERE IdCupom=@IdCupom"
 
         Dim CmdUpdateCupom As FbCommand = New FbCommand(strUpdateSaida, myConexaoF)
 
+        CmdUpdateCupom.Parameters.Add("@OrigemNum", FbDbType.Integer).Value = intIdCupom
         CmdUpdateCupom.Parameters.Add("@ValorMovimento", FbDbType.Decimal).Value = decSaidaValor
         CmdUpdateCupom.Parameters.Add("@IdCupom", FbDbType.Integer).Value = intIdCupom
 
@@ -573,6 +576,7 @@ Public Class frmCupomEditar
 
         ' Rebinding is needed here because the refill replaced the table the grid was showing.
         dgvCupom.DataSource = dSet_CupomUI.Tables(0)
+        ConfigurarGridCupom()
 
         Dim decSubTotal, decDesconto, decTotalCupom As Decimal
         decSubTotal = 0.0
