@@ -248,6 +248,8 @@ Public Class frmCupomEeditar
         txtValorUnitario.Text = Format(decVU, "###,###,##0.00")
         txtValorTotal.Text = Format(totalCupom, "###,###,##0.00")
         txtQuantidade.Text = dgvCupom.Rows(position).Cells(4).Value.ToString
+        txtQuantidade.Enabled = True
+        txtValorUnitario.Enabled = True
 
         txtCodItem.Enabled = False
         tstCancelar.Enabled = True
@@ -552,6 +554,7 @@ Public Class frmCupomEeditar
         Preencher_dSet_CupomUI_AbrirCupom()  'refrescar o Grid
         ' The reload replaces Tables(0) with a new table, so the grid must be bound again.
         dgvCupom.DataSource = ModuloECU.dSet_CupomUI.Tables(0)
+        ConfigurarGridCupom()
         'Labels Unitario e TOTAL - restar o TOTAL 
         Dim decTemp As Decimal = 0
         Decimal.TryParse(lblTotalCupom.Text, decTemp)
