@@ -1,5 +1,6 @@
 Imports FirebirdSql.Data.FirebirdClient
 Public Class frmEmpresa
+    Private trnEmpresa As FbTransaction
 
 
     ''' <summary>
@@ -59,11 +60,13 @@ Public Class frmEmpresa
             myCommandf.Parameters.Add("@InfEmpresa", FbDbType.VarChar, 35).Value = strInfEmpresa
             myCommandf.Parameters.Add("@CnpjEmpresa", FbDbType.VarChar, 20).Value = strCnpjEmpresa
             Dim xLinhasAfetadasf As Integer
-            'Abrindo bd
-            myConexaoF.Open()
+            'Usando a conexão e a transação abertas em DeleteEmpresa
+            myCommandf.Transaction = trnEmpresa
             xLinhasAfetadasf = myCommandf.ExecuteNonQuery
+            trnEmpresa.Commit()
         Catch ex As Exception
             MsgBox("ATENÇÃO: Operação NÃO realizada!!" & vbCrLf & "O sistema retornou: -InsertEmpresa- " & ex.Message, MsgBoxStyle.Critical, "ERRO...")
+            Exit Sub
         Finally
             myConexaoF.Close()
         End Try
@@ -78,14 +81,15 @@ Public Class frmEmpresa
         Try
             'Abrindo bd
             myConexaoF.Open()
+            trnEmpresa = myConexaoF.BeginTransaction()
+            myCommandd.Transaction = trnEmpresa
             xLinhasAfetadasd = myCommandd.ExecuteNonQuery
         Catch ex As Exception
             MsgBox("Não foi possível atualizar a empresa." & vbCrLf & "O sistema retornou: -DeleteEmpresa- " & ex.Message, MsgBoxStyle.Critical, "ERRO...")
-            ' False tells the caller to skip the insert. Finally still closes the connection
-            ' before returning.
-            Return False
-        Finally
+            ' False tells the caller to skip the insert. The connection is closed before
+            ' returning.
             myConexaoF.Close()
+            Return False
         End Try
         Return True
     End Function
