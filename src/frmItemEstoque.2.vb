@@ -363,7 +363,7 @@ Partial Public Class frmItemEstoque
 
         RowIndex = dGridItem.CurrentRow.Index
         ' Rows without an id are skipped.
-        If dGridItem.Rows(RowIndex).Cells("IdItem") Is Nothing Or dGridItem.Rows(RowIndex).Cells("IdItem") Is DBNull.Value Then
+        If dGridItem.Rows(RowIndex).Cells("IdItem").Value Is Nothing Or dGridItem.Rows(RowIndex).Cells("IdItem").Value Is DBNull.Value Then
             Exit Sub
         End If
 
@@ -499,7 +499,7 @@ Partial Public Class frmItemEstoque
                     If indice > -1 Then
                         StrIdItem = dSetItem.Tables(0).Rows(indice).Item(0).ToString
                         MsgBox("Já existe o Código do Item." & vbCrLf & "Identificador: " & StrIdItem & vbCrLf & "Operação cancelada.", MsgBoxStyle.Information, "Código duplicado...")
-                        txtCodItem.Focus()
+                        txtCodItemEditar.Focus()
                         Exit Sub
                     Else
                         ' The new code is unique, so the change is allowed after the warning.
@@ -511,7 +511,7 @@ Partial Public Class frmItemEstoque
                 result = MsgBox("O ITEM selecionado será alterado. Confirma???", MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "Alterar item...")
                 ' Cancelling keeps the edited fields and saves nothing.
                 If result = MsgBoxResult.Cancel Then
-                    txtCodItem.Focus()
+                    txtCodItemEditar.Focus()
                     Exit Sub
                 End If
 
@@ -528,7 +528,7 @@ Partial Public Class frmItemEstoque
                 If indice > -1 Then
                     IdExistente = Convert.ToInt32(dSetItem.Tables(0).Rows(indice).Item(0))
                     MsgBox("Já existe o Código do Item." & vbCrLf & "Identificador = " & IdExistente & vbCrLf & "Operação cancelada.", MsgBoxStyle.Information, "Código duplicado...")
-                    txtCodItem.Focus()
+                    txtCodItemEditar.Focus()
                     Exit Sub
                 End If
 
@@ -560,7 +560,7 @@ Partial Public Class frmItemEstoque
             ' -1.
             indice = SelecionarGridItem(indice)
             If indice = -1 Then
-                Exit Sub
+                formLoading = False
             Else
                 PreencherDados_ItemSelecionado(indice)
             End If
