@@ -165,7 +165,7 @@ Partial Public Class frmItemEstoque
     Public Function SalvarNovoItem() As Integer
         Dim sCmd As String = "INSERT INTO Item( CodItem, NomeItem, VUItem, DiaItem, IdUnidade, Armazenamento, IdFornecedor, TempoCobertura, EstoqueMinimo, EstoqueMaximo, LucroBruto, VUentrada, EstoqueAtual ) " _
                              + "VALUES (@CodItem, @NomeItem, @VUItem, @DiaItem, @IdUnidade, @Armazenamento, @IdFornecedor, " _
-                             + "@TempoCobertura, @EstoqueMinimo, @EstoqueMaximo, @LucroBruto, @VUentrada, @EstoqueAtual)"
+                             + "@TempoCobertura, @EstoqueMinimo, @EstoqueMaximo, @LucroBruto, @VUentrada, @EstoqueAtual) returning IdItem"
         Dim myCmd As FbCommand = New FbCommand(sCmd, myConexaoF)
         myCmd.Parameters.Add("@CodItem", FbDbType.VarChar, 20).Value = Trim(Me.txtCodItemEditar.Text)
         myCmd.Parameters.Add("@NomeItem", FbDbType.VarChar, 50).Value = Trim(Me.txtNomeItemEditar.Text)
@@ -212,12 +212,13 @@ Partial Public Class frmItemEstoque
         Double.TryParse(Me.txtVUentrada.Text, DVUE)
         myCmd.Parameters.Add("@VUentrada", FbDbType.Decimal).Value = DVUE
         myCmd.Parameters.Add("@EstoqueAtual", FbDbType.Integer).Value = 0
+        Dim oNovoId As Object = Nothing
         Try
             myConexaoF.Open()
             ' Finally still runs after this Return -1, so the connection is closed before the id
             ' lookup is skipped.
-            Dim iRows As Integer = myCmd.ExecuteNonQuery
-            If iRows <> 1 Then
+            oNovoId = myCmd.ExecuteScalar
+            If oNovoId Is Nothing Then
                 MsgBox("O Item  NÃO foi incluído.", MsgBoxStyle.Information, "ERRO no banco de dados...")
                 Return -1
             End If
@@ -230,10 +231,10 @@ Partial Public Class frmItemEstoque
         End Try
         'no Firebird o Id é AUTOcrescente então devo buscar qual Id foi inserido como último Item
         Dim iIdItem As Integer = -1
-        ' The id is taken as the highest IdItem after the insert. This matches the new row only if
-        ' no row with a higher id was added between the two commands.
-        Dim sCmdID As String = "SELECT MAX(IdItem) FROM Item"
+        ' The id returned by the insert itself is confirmed by reading that same row back.
+        Dim sCmdID As String = "SELECT MAX(IdItem) FROM Item WHERE IdItem = @IdItem"
         Dim myCmdID As FbCommand = New FbCommand(sCmdID, myConexaoF)
+        myCmdID.Parameters.Add("@IdItem", FbDbType.Integer).Value = oNovoId
         Try
             myConexaoF.Open()
             ' If MAX returns NULL or the query fails, CInt or the command raises, and the method
@@ -326,7 +327,7 @@ Partial Public Class frmItemEstoque
     Public Function SalvarNovoItem_OKmar2018() As Integer
         Dim sCmd As String = "INSERT INTO Item( CodItem, NomeItem, VUItem, DiaItem, IdUnidade, Armazenamento, IdFornecedor, TempoCobertura, EstoqueMinimo, EstoqueMaximo ) " _
                              + "VALUES (parCodItem, parNomeItem, parVUItem, parDiaItem, parIdUnidade, parArmazenamento, parIdFornecedor, " _
-                             + "parTempoCobertura, parEstoqueMinimo, parEstoqueMaximo)"
+                             + "parTempoCobertura, parEstoqueMinimo, parEstoqueMaximo) returning IdItem"
         Dim myCmd As FbCommand = New FbCommand(sCmd, myConexaoF)
         myCmd.Parameters.Add("parCodItem", FbDbType.VarChar, 20).Value = Trim(Me.txtCodItem.Text)
         myCmd.Parameters.Add("parNomeItem", FbDbType.VarChar, 50).Value = Trim(Me.cmbNomeItemLocal.Text)
@@ -364,15 +365,13 @@ Partial Public Class frmItemEstoque
         Dim sCmdID As String = "Select @@Identity"
         Try
             myConexaoF.Open()
-            Dim iRows As Integer = myCmd.ExecuteNonQuery
-            If iRows <> 1 Then
+            Dim oNovoId As Object = myCmd.ExecuteScalar
+            If oNovoId Is Nothing Then
                 MsgBox("O Item  NÃO foi incluído.", MsgBoxStyle.Information, "ERRO no banco de dados...")
                 Return -1
             End If
-            ' The same command object is reused for the id query. Its parameter collection is
-            ' still attached.
-            myCmd.CommandText = sCmdID
-            Dim iIDItem As Integer = CInt(myCmd.ExecuteScalar)
+            ' RETURNING IdItem gives the new id from the insert itself.
+            Dim iIDItem As Integer = CInt(oNovoId)
             Return iIDItem
         Catch ex As Exception
             MsgBox("ERRO ao acessar o banco de dados. Item NÃO foi incluido." + vbCrLf + "O sistema retornou: -SalvarNovoItem- " + vbCrLf + ex.Message, MsgBoxStyle.Critical, "ERRO...")
