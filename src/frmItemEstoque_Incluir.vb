@@ -115,9 +115,11 @@ Public Class frmItemEstoque_Incluir
             ' Returns a dSetUnidade row index, which equals the combo index because both share the
             ' same order.
             indexOfCombo = SelecionarComboUnidade()
-            cmbUnidade.SelectedIndex = indexOfCombo
-            Dim strt As String = cmbUnidade.SelectedItem.ToString
-            cmbUnidade.Text = cmbUnidade.SelectedItem.ToString
+            If indexOfCombo >= 0 Then
+                cmbUnidade.SelectedIndex = indexOfCombo
+                Dim strt As String = cmbUnidade.SelectedItem.ToString
+                cmbUnidade.Text = cmbUnidade.SelectedItem.ToString
+            End If
         End If
 
         cmbFornecedor.Text = "Selecione..."
@@ -532,9 +534,9 @@ Public Class frmItemEstoque_Incluir
         If formLoading = True Then Exit Sub
         If dGridIncluir.CurrentRow Is Nothing Then Exit Sub
 
-        ' The grid row index is used directly as the row index into dSetIncluir.Tables(0). Editing
-        ' and deleting both depend on the two lining up.
-        Dim indexSelectedRowGrid As Integer = dGridIncluir.CurrentRow.Index
+        ' The grid row is mapped back to its own row in dSetIncluir.Tables(0), so editing and
+        ' deleting reach that row even when the grid order differs from the table order.
+        Dim indexSelectedRowGrid As Integer = dSetIncluir.Tables(0).Rows.IndexOf(DirectCast(dGridIncluir.CurrentRow.DataBoundItem, DataRowView).Row)
         indexGrid_RowSelecionada = indexSelectedRowGrid
 
         PreencherDados_ItemSelecionado(indexSelectedRowGrid)
@@ -777,6 +779,10 @@ Public Class frmItemEstoque_Incluir
                 txtCodItemEditar.Focus()
                 Exit Sub
             End If
+        End If
+
+        If UpdateItem_com_dSetIncluir() = False Then
+            Exit Sub
         End If
 
         MsgBox("Item incluído com sucesso!", MsgBoxStyle.Information, "Item incluído...")
