@@ -188,7 +188,7 @@ Public Class frmItemReduzido
 
     Public Function SalvarNovoItem() As Integer
         Dim ComSalvarNovoItem As FirebirdSql.Data.FirebirdClient.FbCommand
-        Dim strSQLInsert As String = "INSERT INTO Item( CodItem, NomeItem, VUItem, DiaItem, IdUnidade, Armazenamento, IdFornecedor ) VALUES (parCodItem, parNomeItem, parVUItem, parDiaItem, parIdUnidade, parArmazenamento, parIdFornecedor)"
+        Dim strSQLInsert As String = "INSERT INTO Item( CodItem, NomeItem, VUItem, DiaItem, IdUnidade, Armazenamento, IdFornecedor ) VALUES (@parCodItem, @parNomeItem, @parVUItem, @parDiaItem, @parIdUnidade, @parArmazenamento, @parIdFornecedor) RETURNING IdItem"
         ComSalvarNovoItem = New FirebirdSql.Data.FirebirdClient.FbCommand(strSQLInsert, ModuloECU.myConexaoF)
 
         ComSalvarNovoItem.Parameters.Add("parCodItem", FirebirdSql.Data.FirebirdClient.FbDbType.VarChar, 20).Value = Trim(Me.txtCodItem.Text)
@@ -232,19 +232,18 @@ Public Class frmItemReduzido
             ' closed when this is called.
             ModuloECU.myConexaoF.Open()
 
-            Dim intretorno As Integer = ComSalvarNovoItem.ExecuteNonQuery
-            ' Any count other than exactly one affected row is reported as failure.
-            If intretorno <> 1 Then Return -1
-            ComSalvarNovoItem.CommandText = strMaxId
+            ' RETURNING IdItem gives the new id from the insert itself.
             Dim intItemID As Integer = Convert.ToInt32(ComSalvarNovoItem.ExecuteScalar())
             Return intItemID
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Erro ao salvar...")
             Return -1
 
 
         Finally
             ModuloECU.myConexaoF.Close()
+            ComSalvarNovoItem.Dispose()
             Cursor.Current = Cursors.Default
         End Try
 
