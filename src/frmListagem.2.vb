@@ -678,8 +678,12 @@ Partial Public Class frmListagem
             ModuloECU.objAdaptadorF.Fill(dSetSaidaMov, "saidaMov")
 
         Catch ex As Exception
-            ' A query failure exits without a message. Finally still closes the connection, and
-            ' the grid keeps its previous source.
+            ' A query failure shows a message and clears the grid. Finally still closes the
+            ' connection.
+            MsgBox("Sem acesso ao Banco de dados. O sistema retornou -tstSaida_Click- :" & Chr(13) _
+                   & Chr(10) & ex.Message, MsgBoxStyle.Critical, "ERRO...")
+            dgvPrint.DataSource = Nothing
+            Label4.Text = String.Empty
             Exit Sub
         Finally
             ModuloECU.myConexaoF.Close()
