@@ -60,7 +60,7 @@ Partial Public Class frmListagem
         ' Size the header correctly so that it will line up with
         ' the rows in the print document.
         Dim iLeft As Integer = 5
-        Dim iTop As Integer = r2.Bottom + 5
+        Dim iTop As Integer = r2.Bottom
 
         Static startPage As Integer = 0
 
@@ -80,7 +80,7 @@ Partial Public Class frmListagem
                 If dgvPrint.Rows(row).HeaderCell.Value Is Nothing Then
                 Else
                     r0 = New Rectangle(iLeft, iTop, dgvPrint.RowHeadersWidth, dgvPrint.Rows(row).Height)
-                    e.Graphics.FillRectangle(New SolidBrush(SystemColors.ControlLight), r0)
+                    e.Graphics.FillRectangle(SystemBrushes.ControlLight, r0)
                     e.Graphics.DrawRectangle(Pens.Black, r0)
                     e.Graphics.DrawString(dgvPrint.Rows(row).HeaderCell.Value.ToString, Me.dgvPrint.Font, Brushes.Black, CType(r0, RectangleF), sf1)
                 End If
@@ -173,6 +173,7 @@ Me.pages.Item(page).rows - 1, Integer)
 
                 ' One page is printed per PrintPage event; returning here with HasMorePages set
                 ' makes the event fire again for startPage.
+                sf1.Dispose()
                 Return
             End If
 
@@ -182,6 +183,7 @@ Me.pages.Item(page).rows - 1, Integer)
             ' 0 and page number 1.
             pageNumber = CType(1, Integer)
         Next
+        sf1.Dispose()
     End Sub
 
     'Codigo para tela de ajuda
