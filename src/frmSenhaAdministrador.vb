@@ -51,6 +51,7 @@ Public Class frmSenhaAdministrador
             Return gerado
 
         Catch ex As System.Exception
+            MsgBox("Erro ao localizar o Administrador: " & ex.Message, MsgBoxStyle.Critical, "Erro...")
             Return -1
         Finally
             myConexaoF.Close()
