@@ -39,7 +39,7 @@ Public Class frmSenhaListar
             tDeslocaSenha.Tables(0).Rows(a).Item(2) = nivelSenha
             Dim nivelUsuario As String = "Nível inválido"
             Dim vNivelUsuario As Integer = -1
-            Integer.TryParse(nivelSenha, vNivelUsuario)
+            If Not Integer.TryParse(nivelSenha, vNivelUsuario) Then vNivelUsuario = -1
             If vNivelUsuario >= 0 And vNivelUsuario <= 9 Then nivelUsuario = arrNivel(vNivelUsuario)
             tDeslocaSenha.Tables(0).Rows(a).Item(2) = nivelUsuario
         Next
