@@ -21,7 +21,7 @@ Public Class frmServerClient
         formLoading = False
         ' Runs after formLoading is lowered, so the form always opens in new-PC mode with empty
         ' fields and no identifier.
-        btnNovoPC.PerformClick()
+        btnNovoPC_Click(btnNovoPC, EventArgs.Empty)
 
         txtNomeComputador.Focus()
     End Sub
@@ -170,7 +170,8 @@ Public Class frmServerClient
             myConexaoF.Open()
             Dim intAfetados As Integer = objCmd.ExecuteNonQuery()
         Catch ex As Exception
-            ' Fails without a message, and the caller then skips the refresh.
+            ' Shows the error, and the caller then skips the refresh.
+            MsgBox("ERRO ao acessar o banco de dados." & vbCrLf & ex.Message, MsgBoxStyle.Critical, "ERRO de acesso...")
             Return False
         Finally
             myConexaoF.Close()
