@@ -314,7 +314,7 @@ Public Class frmUnidade
             Case 120 ' Scroll Up
                 dGridUnidade.FirstDisplayedScrollingRowIndex = Math.Max(0, linhaIndexFirst - scrollLines)
             Case -120 ' Scroll Down
-                dGridUnidade.FirstDisplayedScrollingRowIndex = linhaIndexFirst + scrollLines
+                dGridUnidade.FirstDisplayedScrollingRowIndex = Math.Min(dGridUnidade.Rows.Count - 1, linhaIndexFirst + scrollLines)
         End Select
     End Sub
 
@@ -336,7 +336,7 @@ Public Class frmUnidade
 
                 Dim intLinhaCurrent As Integer = dGridUnidade.CurrentRow.Index
 
-                If dGridUnidade.Rows(intLinhaCurrent).Cells("IdUnidade") Is Nothing Or dGridUnidade.Rows(intLinhaCurrent).Cells("IdUnidade") Is DBNull.Value Then
+                If dGridUnidade.Rows(intLinhaCurrent).Cells("IdUnidade").Value Is Nothing Or dGridUnidade.Rows(intLinhaCurrent).Cells("IdUnidade").Value Is DBNull.Value Then
 
                     IdUnidade_CliqueGridUnidade = -1
                 Else
