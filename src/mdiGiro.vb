@@ -8,8 +8,10 @@ Public Class mdiGiro
     ''' can be shown again without reloading. Closing from the title bar never disposes it.
     ''' </summary>
     Private Sub mdiGiro_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Me.Hide()
-        e.Cancel = True
+        If e.CloseReason = CloseReason.UserClosing Then
+            Me.Hide()
+            e.Cancel = True
+        End If
     End Sub
 
     ''' <summary>
@@ -179,10 +181,10 @@ Public Class mdiGiro
         Dim row1 As DataRow = dSetGrafico.Tables(0).NewRow
         dSetGrafico.Tables(0).Rows.Add(row1)
 
-        ' Month i reads column i of the matching source row. The last month adds no spare row.
+        ' Month i reads column i + 3 (M1 onward) of the exits row and column i of the average stock row. The last month adds no spare row.
         For i As Integer = 1 To 12
             dSetGrafico.Tables(0).Rows(i).Item(0) = i
-            dSetGrafico.Tables(0).Rows(i).Item(1) = dSetGiro_Saida.Tables(0).Rows(PosDGVGiro).Item(i)
+            dSetGrafico.Tables(0).Rows(i).Item(1) = dSetGiro_Saida.Tables(0).Rows(PosDGVGiro).Item(i + 3)
             dSetGrafico.Tables(0).Rows(i).Item(2) = dSetGiro_EstoqueMedio.Tables(0).Rows(PosGiroMedio).Item(i)
 
             If i <> 12 Then
@@ -304,7 +306,7 @@ Public Class mdiGiro
             Dim row As DataRow = dSetGrafico.Tables(0).NewRow
 
             row.Item(0) = i
-            row.Item(1) = dSetGiro_Saida.Tables(0).Rows(PosDtl).Item(i)
+            row.Item(1) = dSetGiro_Saida.Tables(0).Rows(PosDtl).Item(i + 3)
             row.Item(2) = dSetGiro_EstoqueMedio.Tables(0).Rows(PosDgv).Item(i)
             dSetGrafico.Tables(0).Rows.Add(row)
         Next
