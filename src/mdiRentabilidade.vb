@@ -148,6 +148,7 @@ Public Class mdiRentabilidade
     End Sub
 
     Sub PreencherReport()
+        If dSetRentab.Tables.Count = 0 OrElse dSetRentabilidade.Tables.Count = 0 Then Exit Sub
         Cursor.Current = Cursors.WaitCursor
         ' Reset drops the data sources and path from any earlier run, so the Adds below do not
         ' stack duplicate sources.
@@ -196,7 +197,7 @@ Public Class mdiRentabilidade
         ' same order.
         Dim vlItensRent(5) As Integer
         Dim pvTotalItens As Integer = 0
-        pvTotalItens = dSetRentabilidade.Tables(0).Rows.Count
+        If dSetRentabilidade.Tables.Count > 0 Then pvTotalItens = dSetRentabilidade.Tables(0).Rows.Count
 
         ' With no rows, this returns before any band table is added to dSetRentab.
         If pvTotalItens <= 0 Then
@@ -210,13 +211,14 @@ Public Class mdiRentabilidade
         Next
         Dim j As Integer
         For j = 0 To pvTotalItens - 1
-            If dSetRentabilidade.Tables(0).Rows(j).Item(3) Is DBNull.Value _
-            Or dSetRentabilidade.Tables(0).Rows(j).Item(3) Is Nothing Then
+            If dSetRentabilidade.Tables(0).Rows(j).Item(2) Is DBNull.Value _
+            OrElse dSetRentabilidade.Tables(0).Rows(j).Item(2) Is Nothing _
+            OrElse dSetRentabilidade.Tables(0).Rows(j).Item(2).ToString = String.Empty Then
             Else
                 Dim rentabil As Single
-                ' This reads column 2 (Rentabilidade) of tableRent, while the null test above
-                ' looks at column 3. An empty Rentabilidade fails TryParse and leaves 0, so items
-                ' with a zero unit value are counted in the "< 20%" band.
+                ' This reads column 2 (Rentabilidade) of tableRent, the same column tested above.
+                ' Items with a zero unit value have an empty Rentabilidade and are counted in no
+                ' band.
                 Single.TryParse(dSetRentabilidade.Tables(0).Rows(j).Item(2).ToString, rentabil)
                 ' The first matching Case wins, so each upper bound is inclusive. For example,
                 ' 19.99 goes to band 0, 20 and 40 go to band 1, 40.01 goes to band 2, and 100.5
@@ -304,7 +306,7 @@ Public Class mdiRentabilidade
     Private Sub Preencher_dSetRentabilidade()
 
         If Not dSetItem.Tables.Count > 0 Then
-            If dSetItem.Tables(0).Rows.Count <= 0 Then
+            If dSetItem.Tables.Count <= 0 Then
                 MsgBox("Sem movimento...", MsgBoxStyle.Information, "Sem dados...")
                 Exit Sub
             Else
@@ -323,11 +325,12 @@ Public Class mdiRentabilidade
         Dim dt As DataTable = New DataTable("tableRent")
         Dim col As DataColumn = dt.Columns.Add("CodItem", Type.GetType("System.String"))
         Dim colNi As DataColumn = dt.Columns.Add("NomeItem", Type.GetType("System.String"))
-        ' Rentabilidade is stored as text, so the DESC sort below compares strings, not numbers.
-        ' For example, "9.00" ranks above "50.00".
+        ' Rentabilidade is stored as text, so the DESC sort below uses the numeric
+        ' RentabilidadeValor column. For example, "50.00" ranks above "9.00".
         Dim colRi As DataColumn = dt.Columns.Add("Rentabilidade", Type.GetType("System.String"))
         Dim colEi As DataColumn = dt.Columns.Add("entrada", Type.GetType("System.String"))
         Dim colSi As DataColumn = dt.Columns.Add("saida", Type.GetType("System.String"))
+        Dim colRv As DataColumn = dt.Columns.Add("RentabilidadeValor", Type.GetType("System.Single"))
         dSetRentabilidade.Tables.Add(dt)
 
         ' Column indexes 1, 2, 3 and 12 of dSetItem are read as code, name, qtdEntrada and
@@ -363,6 +366,7 @@ Public Class mdiRentabilidade
                 row(2) = Format(valr, "#0.00")
                 row(3) = Format(vrUnitario, "####,##0.00")
                 row(4) = Format(qtdEntrada, "###,##0.00")
+                row(5) = valr
                 dt.Rows.Add(row)
             End If
 
@@ -372,7 +376,7 @@ Public Class mdiRentabilidade
         ' report.
         Dim sortedView As New DataView
         'Sort the first table
-        dSetRentabilidade.Tables(0).DefaultView.Sort = "Rentabilidade DESC"
+        dSetRentabilidade.Tables(0).DefaultView.Sort = "RentabilidadeValor DESC"
         sortedView = dSetRentabilidade.Tables(0).DefaultView
 
         'Now make a new table from the view
