@@ -161,7 +161,7 @@ Partial Public Class frmListagem
             For z = pd.startRow To pd.startRow + pd.rows - 1
                 If dgvPrint.Rows(z).HeaderCell.Value IsNot Nothing Then
                     rectMaster = New Rectangle(x, y, dgvPrint.RowHeadersWidth, dgvPrint.Rows(z).Height)
-                    e.Graphics.FillRectangle(New SolidBrush(SystemColors.ControlLight), rectMaster)
+                    e.Graphics.FillRectangle(SystemBrushes.ControlLight, rectMaster)
                     e.Graphics.DrawRectangle(Pens.Black, rectMaster)
                     e.Graphics.DrawString(dgvPrint.Rows(z).HeaderCell.Value.ToString, dgvPrint.Font, Brushes.Black, rectMaster, fmt)
                 End If

@@ -478,7 +478,7 @@ Partial Public Class frmListagem
                 If dgvPrint.Rows(row).HeaderCell.Value Is Nothing Then
                 Else
                     columnWidth = New Rectangle(currentCol, currentRow, dgvPrint.RowHeadersWidth, dgvPrint.Rows(row).Height)
-                    e.Graphics.FillRectangle(New SolidBrush(SystemColors.ControlLight), columnWidth)
+                    e.Graphics.FillRectangle(SystemBrushes.ControlLight, columnWidth)
                     e.Graphics.DrawRectangle(Pens.Black, columnWidth)
                     e.Graphics.DrawString(dgvPrint.Rows(row).HeaderCell.Value.ToString, dgvPrint.Font, _
                                         Brushes.Black, columnWidth, formato)

@@ -250,7 +250,7 @@ Partial Public Class frmListagem
                                                 dgvPrint.RowHeadersWidth, _
                                                 dgvPrint.Rows(rowCount).Height)
 
-                    e.Graphics.FillRectangle(New SolidBrush(SystemColors.ControlLight), _
+                    e.Graphics.FillRectangle(SystemBrushes.ControlLight, _
                      rectTopLeft)
                     e.Graphics.DrawRectangle(Pens.Black, rectTopLeft)
                     e.Graphics.DrawString(dgvPrint.Rows(rowCount).HeaderCell.Value.ToString, _
