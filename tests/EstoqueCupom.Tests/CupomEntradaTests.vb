@@ -215,12 +215,14 @@ Public Class CupomEntradaTests
         Global.EstoqueCupom.My.MyProject.Forms.frm_Main2.tstAbrirCupomE.PerformClick()
 
         Assert.Contains("Exclusão OK...: Movimento de Entrada EXCLUÍDO!", Mensagens)
+        Assert.True(quantidadeEditavelDepoisDeExcluir)
         Assert.Equal(10, EntradaEstoque(1))
         Assert.Null(EntradaValor("SELECT IdMov FROM Movimento WHERE IdItem=1"))
         Assert.Equal(24D, CDec(EntradaValor("SELECT ValorCupomEntrada FROM CupomEntrada WHERE IdCupomEntrada=1")))
     End Sub
 
     Private excluirNoEditor As Boolean
+    Private quantidadeEditavelDepoisDeExcluir As Boolean
 
     ''' <summary>frmCupomEabrir: Editar on receipt 1; frmCupomEeditar: pick item 1's line, then 5 units or delete it.</summary>
     Private Sub EditarCupomUm(ByVal m As Form)
@@ -236,6 +238,8 @@ Public Class CupomEntradaTests
         Next
         If excluirNoEditor Then
             ed.btnExcluir.PerformClick()
+            ed.dgvCupom.CurrentCell = ed.dgvCupom.Rows(0).Cells(1)
+            quantidadeEditavelDepoisDeExcluir = ed.txtQuantidade.Enabled
         Else
             ed.txtQuantidade.Text = "5"
             ed.btnSalvar.PerformClick()

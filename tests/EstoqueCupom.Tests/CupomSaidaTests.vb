@@ -199,6 +199,35 @@ Public Class CupomSaidaTests
     End Sub
 
     <Fact>
+    Public Sub Editar_ExcluiTodasAsLinhas_ProximaLinhaEditavelECupomZerado()
+        CupomSaida_VendaComDesconto()
+        Dim quantidadeEditavel As Boolean = False
+        AoAbrirModal = Sub(f As Form)
+                           If TypeOf f Is frmCupomAbrir Then
+                               Dim a As frmCupomAbrir = DirectCast(f, frmCupomAbrir)
+                               a.dgvCupomAbrir.ClearSelection()
+                               a.dgvCupomAbrir.Rows(0).Selected = True
+                               a.btnEditar.PerformClick()
+                           ElseIf TypeOf f Is frmCupomEditar Then
+                               Dim ed As frmCupomEditar = DirectCast(f, frmCupomEditar)
+                               ed.dgvCupom.CurrentCell = ed.dgvCupom.Rows(1).Cells(1)
+                               ed.btnExcluir.PerformClick()
+                               ed.dgvCupom.CurrentCell = ed.dgvCupom.Rows(0).Cells(1)
+                               quantidadeEditavel = ed.txtQuantidade.Enabled
+                               ed.btnExcluir.PerformClick()
+                               ed.Close()
+                           Else
+                               f.Close()
+                           End If
+                       End Sub
+        Global.EstoqueCupom.My.MyProject.Forms.frm_Main2.tstAbrirCupomS.PerformClick()
+        Application.DoEvents()
+        Assert.True(quantidadeEditavel)
+        ' 40,50 after the 10 % discount, less both lines (45,00): the empty receipt is stored as 0.
+        Assert.Equal(0D, CupomSaida_Numero("SELECT ValorCupom FROM Cupom WHERE IdCupom=1"))
+    End Sub
+
+    <Fact>
     Public Sub DescontoEmValorDepoisDeAbrirENovo_EntraNoTotal()
         Dim c As frmCupom = CupomSaida_VendaComDesconto()
         AoAbrirModal = Sub(f As Form)
