@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 ''' <summary>
-''' Issue 10: administration jobs of the main window (company, backup, window placement).
+''' Administration jobs of the main window (company, backup, window placement).
 ''' </summary>
 <Collection("Programa")>
 Public Class AdministracaoTests

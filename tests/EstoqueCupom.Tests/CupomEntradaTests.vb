@@ -1,7 +1,7 @@
 Imports System.Drawing.Printing
 
 ''' <summary>
-''' The goods-entry receipt (issue 6): frmCupomE from the main window's Entrada tab, reopened in
+''' The goods-entry receipt: frmCupomE from the main window's Entrada tab, reopened in
 ''' frmCupomEabrir and edited in frmCupomEeditar, each on a fresh database with two items.
 ''' </summary>
 <Collection("Programa")>

@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports FirebirdSql.Data.FirebirdClient
 
 ''' <summary>
-''' The sales receipt (cupom de saída), issue 5: sold through frmCupom's own handlers on a fresh
+''' The sales receipt (cupom de saída): sold through frmCupom's own handlers on a fresh
 ''' database holding two items, then opened, printed and edited.
 ''' </summary>
 <Collection("Programa")>

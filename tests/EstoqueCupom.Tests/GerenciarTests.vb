@@ -284,7 +284,7 @@ Public Class GerenciarTests
         Assert.Equal(CInt(60 / Now.Month).ToString, item.txtEstoqueMinimo.Text)
     End Sub
 
-    ' ---------------------------------------------------------------- issue 13: stock before each movement
+    ' ---------------------------------------------------------------- stock before each movement
 
     ''' <summary>
     ''' Item 10001 (stock 10): an entry of 5, then two sales (2, then 3) finalised one after the

@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports FirebirdSql.Data.FirebirdClient
 
 ''' <summary>
-''' Items, units, suppliers and inventory (issue 7), driven through the forms' own handlers on a
+''' Items, units, suppliers and inventory, driven through the forms' own handlers on a
 ''' fresh database.
 ''' </summary>
 <Collection("Programa")>

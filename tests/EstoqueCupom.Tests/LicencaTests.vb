@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 3: the trial gate Verificar_PermitirOperacao and the counter it keeps in tecuth.dll.
+''' The trial gate Verificar_PermitirOperacao and the counter it keeps in tecuth.dll.
 ''' </summary>
 <Collection("Programa")>
 Public Class LicencaTests
