@@ -73,9 +73,9 @@ Partial Public Class frmListagem
             iTop += dgvPrint.ColumnHeadersHeight
 
             ' Iterate through the rows in the current page.
-            For row As Integer = CType(Me.pages.Item(page).startRow, Integer) _
-                   To CType(Me.pages.Item(page).startRow + _
-                   Me.pages.Item(page).rows - 1, Integer)
+            For row As Integer = Me.pages.Item(page).startRow _
+                   To Me.pages.Item(page).startRow + _
+                   Me.pages.Item(page).rows - 1
 
                 If dgvPrint.Rows(row).HeaderCell.Value Is Nothing Then
                 Else
@@ -84,21 +84,21 @@ Partial Public Class frmListagem
                     e.Graphics.DrawRectangle(Pens.Black, r0)
                     e.Graphics.DrawString(dgvPrint.Rows(row).HeaderCell.Value.ToString, Me.dgvPrint.Font, Brushes.Black, CType(r0, RectangleF), sf1)
                 End If
-                iTop += CType(dgvPrint.Rows(row).Height, Integer)
+                iTop += dgvPrint.Rows(row).Height
             Next
 
             ' r0 is always as wide as the row headers here, so the column headers start just right
             ' of the row header column.
-            iLeft += CType(r0.Width, Integer)
+            iLeft += r0.Width
 
 
             ' Print columns for the current page
 
             iTop = r2.Bottom
 
-            For col As Integer = CType(Me.pages.Item(page).startCol, Integer) _
-                To CType(Me.pages.Item(page).startCol + _
-                Me.pages.Item(page).columns - 1, Integer)
+            For col As Integer = Me.pages.Item(page).startCol _
+                To Me.pages.Item(page).startCol + _
+                Me.pages.Item(page).columns - 1
 
                 r0 = New Rectangle(iLeft, iTop, dgvPrint.Columns(col).Width, dgvPrint.ColumnHeadersHeight)
                 e.Graphics.DrawRectangle(Pens.Black, r0)
@@ -121,23 +121,23 @@ Partial Public Class frmListagem
 
             ' Data rows start one column-header height below the title, level with the row headers
             ' drawn above.
-            iTop = r2.Bottom + CType(Me.dgvPrint.ColumnHeadersHeight, Integer)
+            iTop = r2.Bottom + Me.dgvPrint.ColumnHeadersHeight
 
             ' Print rows for the current page.
 
-            For row As Integer = CType(Me.pages.Item(page).startRow, Integer) _
-To CType(Me.pages.Item(page).startRow + _
-Me.pages.Item(page).rows - 1, Integer)
+            For row As Integer = Me.pages.Item(page).startRow _
+To Me.pages.Item(page).startRow + _
+Me.pages.Item(page).rows - 1
 
                 ' Add the total width of the header row for each time
                 ' a new page is started.
-                iLeft = CType(5 + dgvPrint.RowHeadersWidth, Integer)
+                iLeft = 5 + dgvPrint.RowHeadersWidth
 
 
                 ' Print each cell in a row.
-                For col As Integer = CType(Me.pages.Item(page).startCol, Integer) _
-        To CType(Me.pages.Item(page).startCol + _
-        Me.pages.Item(page).columns - 1, Integer)
+                For col As Integer = Me.pages.Item(page).startCol _
+        To Me.pages.Item(page).startCol + _
+        Me.pages.Item(page).columns - 1
 
                     r0 = New Rectangle(iLeft, iTop, dgvPrint.Columns(col).Width, dgvPrint.Rows(row).Height)
 
@@ -178,10 +178,10 @@ Me.pages.Item(page).rows - 1, Integer)
             End If
 
             ' Reset the variables when printing is done.
-            startPage = CType(0, Integer)
+            startPage = 0
             ' Reached only after the last page, leaving the next print job to start again at page
             ' 0 and page number 1.
-            pageNumber = CType(1, Integer)
+            pageNumber = 1
         Next
         sf1.Dispose()
     End Sub
