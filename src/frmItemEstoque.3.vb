@@ -19,7 +19,7 @@ Partial Public Class frmItemEstoque
         myCmd.Parameters.Add("@NomeItem", FbDbType.VarChar, 50).Value = Trim(Me.txtNomeItemEditar.Text)
         ' CDbl raises on empty or non-numeric text. This runs before the Try, so that exception
         ' reaches the caller instead of the message box.
-        myCmd.Parameters.Add("@VUitem", FbDbType.Decimal).Value = CDbl(CDbl(Me.txtVUsaida.Text))
+        myCmd.Parameters.Add("@VUitem", FbDbType.Decimal).Value = CDbl(Me.txtVUsaida.Text)
         Dim idUnidade As Integer = 0
         Dim idUnidadeRef As Integer = 1
         If Me.cmbUnidade.SelectedIndex >= 0 Then
@@ -107,7 +107,7 @@ Partial Public Class frmItemEstoque
         Dim iRows As Integer
         'Preencher com as varíaveis...
         myCmd.Parameters.Add("parNomeItem", FbDbType.VarChar, 50).Value = Trim(Me.cmbNomeItemLocal.Text)
-        myCmd.Parameters.Add("parVUitem", FbDbType.Decimal).Value = CDbl(CDbl(Me.txtVUsaida.Text))
+        myCmd.Parameters.Add("parVUitem", FbDbType.Decimal).Value = CDbl(Me.txtVUsaida.Text)
         Dim idUnidade As Integer = 0
         Dim idUnidadeRef As Integer = 1
         If Me.cmbUnidade.SelectedIndex >= 0 Then
@@ -138,8 +138,8 @@ Partial Public Class frmItemEstoque
         End If
         ' CInt raises on empty or non-numeric text. This runs outside the Try, so the exception
         ' reaches the caller.
-        myCmd.Parameters.Add("parTempoCobertura", FbDbType.Integer).Value = CInt(CInt(Me.txtCobertura.Text))
-        myCmd.Parameters.Add("parEstoqueMinimo", FbDbType.Integer).Value = CInt(CInt(Me.txtEstoqueMinimo.Text))
+        myCmd.Parameters.Add("parTempoCobertura", FbDbType.Integer).Value = CInt(Me.txtCobertura.Text)
+        myCmd.Parameters.Add("parEstoqueMinimo", FbDbType.Integer).Value = CInt(Me.txtEstoqueMinimo.Text)
         myCmd.Parameters.Add("parEstoqueMaximo", FbDbType.Integer).Value = Trim(Me.txtEstoqueMaximo.Text)
         myCmd.Parameters.Add("parIdItem", FbDbType.Integer).Value = IdItemX
         Try
@@ -169,9 +169,9 @@ Partial Public Class frmItemEstoque
         Dim myCmd As FbCommand = New FbCommand(sCmd, myConexaoF)
         myCmd.Parameters.Add("@CodItem", FbDbType.VarChar, 20).Value = Trim(Me.txtCodItemEditar.Text)
         myCmd.Parameters.Add("@NomeItem", FbDbType.VarChar, 50).Value = Trim(Me.txtNomeItemEditar.Text)
-        myCmd.Parameters.Add("@VUitem", FbDbType.Decimal).Value = CDbl(CDbl(Me.txtVUsaida.Text))
+        myCmd.Parameters.Add("@VUitem", FbDbType.Decimal).Value = CDbl(Me.txtVUsaida.Text)
         ' DiaItem records the local date and time of creation.
-        myCmd.Parameters.Add("@DiaItem", FbDbType.TimeStamp).Value = CDate(Now)
+        myCmd.Parameters.Add("@DiaItem", FbDbType.TimeStamp).Value = Now
         Dim idUnidade As Integer = 0
         Dim idUnidadeRef As Integer = 1
         If Me.cmbUnidade.SelectedIndex >= 0 Then
@@ -260,8 +260,8 @@ Partial Public Class frmItemEstoque
         Dim myCmd As FbCommand = New FbCommand(sCmd, myConexaoF)
         myCmd.Parameters.Add("@CodItem", FbDbType.VarChar, 20).Value = Trim(Me.txtCodItem.Text)
         myCmd.Parameters.Add("@NomeItem", FbDbType.VarChar, 50).Value = Trim(Me.cmbNomeItemLocal.Text)
-        myCmd.Parameters.Add("@VUitem", FbDbType.Decimal).Value = CDbl(CDbl(Me.txtVUsaida.Text))
-        myCmd.Parameters.Add("@DiaItem", FbDbType.TimeStamp).Value = CDate(Now)
+        myCmd.Parameters.Add("@VUitem", FbDbType.Decimal).Value = CDbl(Me.txtVUsaida.Text)
+        myCmd.Parameters.Add("@DiaItem", FbDbType.TimeStamp).Value = Now
         Dim idUnidade As Integer = 0
         Dim idUnidadeRef As Integer = 1
         If Me.cmbUnidade.SelectedIndex >= 0 Then
@@ -331,8 +331,8 @@ Partial Public Class frmItemEstoque
         Dim myCmd As FbCommand = New FbCommand(sCmd, myConexaoF)
         myCmd.Parameters.Add("parCodItem", FbDbType.VarChar, 20).Value = Trim(Me.txtCodItem.Text)
         myCmd.Parameters.Add("parNomeItem", FbDbType.VarChar, 50).Value = Trim(Me.cmbNomeItemLocal.Text)
-        myCmd.Parameters.Add("parVUitem", FbDbType.Decimal).Value = CDbl(CDbl(Me.txtVUsaida.Text))
-        myCmd.Parameters.Add("parDiaItem", FbDbType.TimeStamp).Value = CDate(Now)
+        myCmd.Parameters.Add("parVUitem", FbDbType.Decimal).Value = CDbl(Me.txtVUsaida.Text)
+        myCmd.Parameters.Add("parDiaItem", FbDbType.TimeStamp).Value = Now
         Dim idUnidade As Integer = 0
         Dim idUnidadeRef As Integer = 1
         If Me.cmbUnidade.SelectedIndex >= 0 Then
@@ -358,9 +358,9 @@ Partial Public Class frmItemEstoque
             myCmd.Parameters.Add("parIdFornecedor", FbDbType.Integer).Value = DBNull.Value
         End If
         ' These CInt conversions raise on empty or non-numeric text before the Try is entered.
-        myCmd.Parameters.Add("parTempoCobertura", FbDbType.Integer).Value = CInt(CInt(Me.txtCobertura.Text))
-        myCmd.Parameters.Add("parEstoqueMinimo", FbDbType.Integer).Value = CInt(CInt(Me.txtEstoqueMinimo.Text))
-        myCmd.Parameters.Add("parEstoqueMaximo", FbDbType.Integer).Value = CInt(CInt(Me.txtEstoqueMaximo.Text))
+        myCmd.Parameters.Add("parTempoCobertura", FbDbType.Integer).Value = CInt(Me.txtCobertura.Text)
+        myCmd.Parameters.Add("parEstoqueMinimo", FbDbType.Integer).Value = CInt(Me.txtEstoqueMinimo.Text)
+        myCmd.Parameters.Add("parEstoqueMaximo", FbDbType.Integer).Value = CInt(Me.txtEstoqueMaximo.Text)
         'no Firebird o Valor das SEQUENCE é atribuido durante o execute, então devo pedir ele para pegar o último ID registrado
         Dim sCmdID As String = "Select @@Identity"
         Try

@@ -196,7 +196,7 @@ Public Class frmItemReduzido
         ' Text already passed Decimal.TryParse above with the same culture, so this conversion
         ' receives a parseable number.
         ComSalvarNovoItem.Parameters.Add("parVUitem", FirebirdSql.Data.FirebirdClient.FbDbType.Double).Value = Convert.ToDouble(Me.txtVUsaida.Text)
-        ComSalvarNovoItem.Parameters.Add("parDiaItem", FirebirdSql.Data.FirebirdClient.FbDbType.Date).Value = Convert.ToDateTime(Now)
+        ComSalvarNovoItem.Parameters.Add("parDiaItem", FirebirdSql.Data.FirebirdClient.FbDbType.Date).Value = Now
         Dim intX As Integer = 0
         Dim intIdUnid As Integer = 1
         ' With nothing selected, unit id 1 is stored.
