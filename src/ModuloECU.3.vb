@@ -362,8 +362,8 @@ Module ModuloECU
                     Dim strValor As String = dSetUmItem.Tables(0).Rows(0)(3).ToString
                     ' Conversion and formatting follow the current culture. Under pt-BR, 1234.5
                     ' becomes "1.234,50". Decimal keeps the cents of large prices exactly.
-                    Dim SngValor As Decimal = Convert.ToDecimal(strValor)
-                    arrUmItem(3) = Format(SngValor, "###,###,##0.00")
+                    Dim decValor As Decimal = Convert.ToDecimal(strValor)
+                    arrUmItem(3) = Format(decValor, "###,###,##0.00")
                 Catch ex As Exception
                     arrUmItem(3) = "0,00"
                 End Try

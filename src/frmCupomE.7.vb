@@ -130,14 +130,14 @@ Partial Public Class frmCupomE
     ''' </summary>
     Private Sub txtQuantidade_TextChanged(sender As Object, e As EventArgs) Handles txtQuantidade.TextChanged, txtValorUnitarioX.TextChanged
         Try
-            Dim strTresPrimeirosNumerosCodigoDeAcesso As String = ""
+            Dim strCincoPrimeirosDoCodigo As String = ""
             ' An item code shorter than five characters throws here. The empty Catch skips only
             ' this check, and the total below is still computed.
-            strTresPrimeirosNumerosCodigoDeAcesso = Trim(txtCodItem.Text).Substring(0, 5)
+            strCincoPrimeirosDoCodigo = Trim(txtCodItem.Text).Substring(0, 5)
 
             ' When the quantity text equals the first five characters of the item code, the
             ' quantity is reset to 1.
-            If strTresPrimeirosNumerosCodigoDeAcesso = Trim(txtQuantidade.Text) Then
+            If strCincoPrimeirosDoCodigo = Trim(txtQuantidade.Text) Then
                 txtQuantidade.Text = "1"
             End If
         Catch ex As Exception

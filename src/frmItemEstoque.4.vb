@@ -239,12 +239,12 @@ Partial Public Class frmItemEstoque
         End If
         ' The last history row is taken as the current entry price, so the rows must come ordered
         ' with the latest last. With no history the entry price stays 0.
-        Dim dblHistorico As Integer = dSetIVU_UmItem.Tables(0).Rows.Count
+        Dim intHistorico As Integer = dSetIVU_UmItem.Tables(0).Rows.Count
         Dim fltVUEntrada As Single = 0
-        If dblHistorico > 0 Then
-            If dSetIVU_UmItem.Tables(0).Rows((dblHistorico - 1))(2) Is Nothing Or dSetIVU_UmItem.Tables(0).Rows((dblHistorico - 1))(2) Is System.DBNull.Value Then
+        If intHistorico > 0 Then
+            If dSetIVU_UmItem.Tables(0).Rows((intHistorico - 1))(2) Is Nothing Or dSetIVU_UmItem.Tables(0).Rows((intHistorico - 1))(2) Is System.DBNull.Value Then
             Else
-                fltVUEntrada = Convert.ToSingle(dSetIVU_UmItem.Tables(0).Rows(dblHistorico - 1)(2))
+                fltVUEntrada = Convert.ToSingle(dSetIVU_UmItem.Tables(0).Rows(intHistorico - 1)(2))
             End If
         Else
             'Condição normalmente acontece para itens recem-incluidos
