@@ -362,7 +362,6 @@ Partial Public Class frmItemEstoque
         myCmd.Parameters.Add("parEstoqueMinimo", FbDbType.Integer).Value = CInt(Me.txtEstoqueMinimo.Text)
         myCmd.Parameters.Add("parEstoqueMaximo", FbDbType.Integer).Value = CInt(Me.txtEstoqueMaximo.Text)
         'no Firebird o Valor das SEQUENCE é atribuido durante o execute, então devo pedir ele para pegar o último ID registrado
-        Dim sCmdID As String = "Select @@Identity"
         Try
             myConexaoF.Open()
             Dim oNovoId As Object = myCmd.ExecuteScalar

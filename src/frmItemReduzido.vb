@@ -224,7 +224,6 @@ Public Class frmItemReduzido
             ComSalvarNovoItem.Parameters.Add("parIdFornecedor", FirebirdSql.Data.FirebirdClient.FbDbType.Integer).Value = DBNull.Value
         End If
 
-        Dim strMaxId As String = "Select @@Identity"
         Try
 
 
