@@ -61,6 +61,23 @@ Public Class CupomSaidaTests
         c.btnSalvar.PerformClick()
     End Sub
 
+    ''' <summary>Abrir: Editar on the first receipt, then acao in frmCupomEditar, which closes after it.</summary>
+    Private Shared Sub CupomSaida_AoEditarOPrimeiro(ByVal acao As Action(Of frmCupomEditar))
+        AoAbrirModal = Sub(f As Form)
+                           If TypeOf f Is frmCupomAbrir Then
+                               Dim a As frmCupomAbrir = DirectCast(f, frmCupomAbrir)
+                               a.dgvCupomAbrir.ClearSelection()
+                               a.dgvCupomAbrir.Rows(0).Selected = True
+                               a.btnEditar.PerformClick()
+                           ElseIf TypeOf f Is frmCupomEditar Then
+                               acao(DirectCast(f, frmCupomEditar))
+                               f.Close()
+                           Else
+                               f.Close()
+                           End If
+                       End Sub
+    End Sub
+
     Private Shared Function CupomSaida_Numero(ByVal sql As String) As Decimal
         Return Convert.ToDecimal(CupomSaida_Consulta(sql))
     End Function
@@ -163,27 +180,16 @@ Public Class CupomSaidaTests
     Public Sub AbrirF2Editar_AlteraEExcluiLinhaNoEstoqueENoTotal()
         Dim c As frmCupom = CupomSaida_VendaComDesconto()
         Dim cliente As String = Nothing
-        AoAbrirModal = Sub(f As Form)
-                           If TypeOf f Is frmCupomAbrir Then
-                               Dim a As frmCupomAbrir = DirectCast(f, frmCupomAbrir)
-                               a.dgvCupomAbrir.ClearSelection()
-                               a.dgvCupomAbrir.Rows(0).Selected = True
-                               a.btnEditar.PerformClick()
-                           ElseIf TypeOf f Is frmCupomEditar Then
-                               Dim ed As frmCupomEditar = DirectCast(f, frmCupomEditar)
-                               cliente = ed.txtCliente.Text
-                               ' Rows as the query gives them: find 001 (2 units) and 002.
-                               Dim i001 As Integer = If(ed.dgvCupom.Rows(0).Cells(1).Value.ToString.Trim = "001", 0, 1)
-                               ed.dgvCupom.CurrentCell = ed.dgvCupom.Rows(i001).Cells(1)
-                               ed.txtQuantidade.Text = "3"
-                               ed.btnSalvar.PerformClick()
-                               ed.dgvCupom.CurrentCell = ed.dgvCupom.Rows(1 - i001).Cells(1)
-                               ed.btnExcluir.PerformClick()
-                               ed.Close()
-                           Else
-                               f.Close()
-                           End If
-                       End Sub
+        CupomSaida_AoEditarOPrimeiro(Sub(ed As frmCupomEditar)
+                                         cliente = ed.txtCliente.Text
+                                         ' Rows as the query gives them: find 001 (2 units) and 002.
+                                         Dim i001 As Integer = If(ed.dgvCupom.Rows(0).Cells(1).Value.ToString.Trim = "001", 0, 1)
+                                         ed.dgvCupom.CurrentCell = ed.dgvCupom.Rows(i001).Cells(1)
+                                         ed.txtQuantidade.Text = "3"
+                                         ed.btnSalvar.PerformClick()
+                                         ed.dgvCupom.CurrentCell = ed.dgvCupom.Rows(1 - i001).Cells(1)
+                                         ed.btnExcluir.PerformClick()
+                                     End Sub)
         c.tstAbrir.PerformClick()
         Application.DoEvents()
         Assert.Equal("Maria", cliente)
@@ -202,24 +208,13 @@ Public Class CupomSaidaTests
     Public Sub Editar_ExcluiTodasAsLinhas_ProximaLinhaEditavelECupomZerado()
         CupomSaida_VendaComDesconto()
         Dim quantidadeEditavel As Boolean = False
-        AoAbrirModal = Sub(f As Form)
-                           If TypeOf f Is frmCupomAbrir Then
-                               Dim a As frmCupomAbrir = DirectCast(f, frmCupomAbrir)
-                               a.dgvCupomAbrir.ClearSelection()
-                               a.dgvCupomAbrir.Rows(0).Selected = True
-                               a.btnEditar.PerformClick()
-                           ElseIf TypeOf f Is frmCupomEditar Then
-                               Dim ed As frmCupomEditar = DirectCast(f, frmCupomEditar)
-                               ed.dgvCupom.CurrentCell = ed.dgvCupom.Rows(1).Cells(1)
-                               ed.btnExcluir.PerformClick()
-                               ed.dgvCupom.CurrentCell = ed.dgvCupom.Rows(0).Cells(1)
-                               quantidadeEditavel = ed.txtQuantidade.Enabled
-                               ed.btnExcluir.PerformClick()
-                               ed.Close()
-                           Else
-                               f.Close()
-                           End If
-                       End Sub
+        CupomSaida_AoEditarOPrimeiro(Sub(ed As frmCupomEditar)
+                                         ed.dgvCupom.CurrentCell = ed.dgvCupom.Rows(1).Cells(1)
+                                         ed.btnExcluir.PerformClick()
+                                         ed.dgvCupom.CurrentCell = ed.dgvCupom.Rows(0).Cells(1)
+                                         quantidadeEditavel = ed.txtQuantidade.Enabled
+                                         ed.btnExcluir.PerformClick()
+                                     End Sub)
         Global.EstoqueCupom.My.MyProject.Forms.frm_Main2.tstAbrirCupomS.PerformClick()
         Application.DoEvents()
         Assert.True(quantidadeEditavel)
