@@ -159,8 +159,7 @@ Partial Public Class frmItemEstoque
         End Try
     End Function
     ''' <summary>
-    ''' Inserts a new item from the edit boxes and returns its IdItem, or -1 if the insert or the id
-    ''' lookup fails.
+    ''' Inserts a new item from the edit boxes and returns its IdItem, or -1 if the insert fails.
     ''' </summary>
     Public Function SalvarNovoItem() As Integer
         Dim sCmd As String = "INSERT INTO Item( CodItem, NomeItem, VUItem, DiaItem, IdUnidade, Armazenamento, IdFornecedor, TempoCobertura, EstoqueMinimo, EstoqueMaximo, LucroBruto, VUentrada, EstoqueAtual ) " _
@@ -215,8 +214,7 @@ Partial Public Class frmItemEstoque
         Dim oNovoId As Object = Nothing
         Try
             myConexaoF.Open()
-            ' Finally still runs after this Return -1, so the connection is closed before the id
-            ' lookup is skipped.
+            ' Finally still runs after this Return -1, so the connection is closed on this path too.
             oNovoId = myCmd.ExecuteScalar
             If oNovoId Is Nothing Then
                 MsgBox("O Item  NÃO foi incluído.", MsgBoxStyle.Information, "ERRO no banco de dados...")
@@ -229,24 +227,8 @@ Partial Public Class frmItemEstoque
             myConexaoF.Close()
             Cursor.Current = Cursors.Default
         End Try
-        'no Firebird o Id é AUTOcrescente então devo buscar qual Id foi inserido como último Item
-        Dim iIdItem As Integer = -1
-        ' The id returned by the insert itself is confirmed by reading that same row back.
-        Dim sCmdID As String = "SELECT MAX(IdItem) FROM Item WHERE IdItem = @IdItem"
-        Dim myCmdID As FbCommand = New FbCommand(sCmdID, myConexaoF)
-        myCmdID.Parameters.Add("@IdItem", FbDbType.Integer).Value = oNovoId
-        Try
-            myConexaoF.Open()
-            ' If MAX returns NULL or the query fails, CInt or the command raises, and the method
-            ' returns -1.
-            iIdItem = CInt(myCmdID.ExecuteScalar)
-        Catch ex As Exception
-            iIdItem = -1
-        Finally
-            myConexaoF.Close()
-            Cursor.Current = Cursors.Default
-        End Try
-        Return iIdItem
+        ' RETURNING IdItem gives the new id from the insert itself.
+        Return CInt(oNovoId)
     End Function
     ''' <summary>
     ''' RETURNING IdItem makes ExecuteScalar yield the new id from the insert itself, so no second
