@@ -314,12 +314,8 @@ Module ModuloECU
             objAdaptadorF.SelectCommand = myCommandSaldoAnterior
             objAdaptadorF.Fill(dSetUmItem, "UmItem")
         Catch ex As Exception
-            ' On a query failure the entries are emptied before the sub leaves, so the array does
-            ' not keep the previous item's values.
-            For iPos As Integer = 0 To 5
-                arrUmItem(iPos) = String.Empty
-            Next
-            Exit Sub
+            ' On a query failure the sub goes on to the reset below, so the array does not keep the
+            ' previous item's values; with no row loaded it then leaves.
         Finally
             myConexaoF.Close()
         End Try
