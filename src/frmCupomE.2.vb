@@ -432,8 +432,33 @@ Partial Public Class frmCupomE
         Else
         End If
 
-        ' The running subtotal is updated before any rows are added, and is reversed if loading
-        ' the item schema fails.
+        ' The first save loads the item table's schema only: no row has IdItem -50, so Fill
+        ' creates an empty "CupomEntradaItem" table with the item columns that later rows are
+        ' copied into.
+        If dSet_CupomEntradaItem.Tables.Count <= 0 Then
+
+            Try
+                myConexaoF.Open()
+                Dim stringSQL As String = String.Empty
+                stringSQL = "SELECT * FROM item" & _
+                            " WHERE IdItem=@IdItem"
+                Dim myCommando As New FbCommand(stringSQL, myConexaoF)
+                myCommando.Parameters.Add("@IdItem", FbDbType.Integer).Value = -50
+                objAdaptadorF.SelectCommand = myCommando
+                objAdaptadorF.Fill(dSet_CupomEntradaItem, "CupomEntradaItem")
+
+            Catch ex As Exception
+                MsgBox("Erro... O sistema retornou: -btnSalvar-." & vbCrLf & ex.Message, MsgBoxStyle.Critical, "ERRO ao acessar banco de dados...")
+                Exit Sub
+            Finally
+                myConexaoF.Close()
+            End Try
+
+        Else
+        End If
+
+        ' The running subtotal is updated before any rows are added. The item schema is loaded
+        ' first, so a failure there leaves the receipt as it was.
         decSubTotalCupomEntrada = decSubTotalCupomEntrada + Convert.ToDecimal(douTotal)
         TotalizarCupomEntrada()
 
@@ -470,35 +495,6 @@ Partial Public Class frmCupomE
         dgvCupomEntrada.DataSource = dSet_CupomEntradaUI.Tables(0)
         ConfigurarGridCupomEntrada()
         dgvCupomEntrada.ClearSelection()
-
-        ' The first save loads the item table's schema only: no row has IdItem -50, so Fill
-        ' creates an empty "CupomEntradaItem" table with the item columns that later rows are
-        ' copied into.
-        If dSet_CupomEntradaItem.Tables.Count <= 0 Then
-
-            Try
-                myConexaoF.Open()
-                Dim stringSQL As String = String.Empty
-                stringSQL = "SELECT * FROM item" & _
-                            " WHERE IdItem=@IdItem"
-                Dim myCommando As New FbCommand(stringSQL, myConexaoF)
-                myCommando.Parameters.Add("@IdItem", FbDbType.Integer).Value = -50
-                objAdaptadorF.SelectCommand = myCommando
-                objAdaptadorF.Fill(dSet_CupomEntradaItem, "CupomEntradaItem")
-
-            Catch ex As Exception
-                MsgBox("Erro... O sistema retornou: -btnSalvar-." & vbCrLf & ex.Message, MsgBoxStyle.Critical, "ERRO ao acessar banco de dados...")
-                dSet_CupomEntradaInput.Tables(0).Rows.RemoveAt(0)
-                dSet_CupomEntradaUI.Tables(0).Rows.RemoveAt(0)
-                decSubTotalCupomEntrada = decSubTotalCupomEntrada - Convert.ToDecimal(douTotal)
-                TotalizarCupomEntrada()
-                Exit Sub
-            Finally
-                myConexaoF.Close()
-            End Try
-
-        Else
-        End If
 
         ' The selected item row is cloned and then copied column by column, by position. This
         ' relies on dSet_CupomEntradaItem having the same column order as dSetItem, since both
