@@ -455,7 +455,7 @@ Public Class frmSenhaMaster3
         '________________________________________________________
         '0=Administrador, 1=Dono/Supervisor, 2=Gerente, 3=Estoquista, 4=Caixa, 5=Balção, 6=Diversos
         Dim qualNivelX As Integer = cmbNivel.SelectedIndex
-        If qualNivelX >= 0 And qualNivelX <= 9 Then
+        If qualNivelX > 0 And qualNivelX <= 9 Then
 
         Else
             If qualNivelX = 0 Then
@@ -516,7 +516,7 @@ Public Class frmSenhaMaster3
             Dim nivelAlterado As Boolean
 
             txtNovaSenha.Text = txtNovaSenha.Text.Replace(" ", "")
-            If Trim$(txtSenhaAtual.Text) = Trim$(txtNovaSenha.Text) Then
+            If Trim$(txtNovaSenha.Text) = "" Or Trim$(txtSenhaAtual.Text) = Trim$(txtNovaSenha.Text) Then
                 'a senha não foi alterada
             Else
                 senhaAlterada = True

@@ -121,6 +121,10 @@ Public Class SenhasTests
         IncluirSenha("ger", "111", 2)
         Assert.Contains("Senha OK...: Senha incluída com sucesso!", Mensagens)
         Assert.True(Existe("ger", "111", 2))
+        ' Administrador cannot be chosen for a new password.
+        IncluirSenha("chefe", "111", 0)
+        Assert.Contains("Erro...: Não é permitido o Nivel de Administrador.", Mensagens)
+        Assert.False(Existe("chefe", "111", 0))
     End Sub
 
     <Fact>
@@ -140,6 +144,17 @@ Public Class SenhasTests
         Assert.Contains("Senha OK...: Senha ALTERADA com sucesso!", Mensagens)
         Assert.False(Existe("ger", "111", 2))
         Assert.True(Existe("ger", "222", 3))
+        ' An empty new password keeps the current one; only the level changes.
+        UsarSenhaMaster(Sub(m)
+                            m.rbAlterar.PerformClick()
+                            m.txtNome.Text = "ger"
+                            m.txtSenhaAtual.Text = "222"
+                            m.cmbNivel.SelectedIndex = 3
+                            m.txtNovaSenha.Text = ""
+                            m.cmbNovoNivel.SelectedIndex = 2
+                            m.btnSalvarSenha.PerformClick()
+                        End Sub)
+        Assert.True(Existe("ger", "222", 2))
     End Sub
 
     <Fact>
