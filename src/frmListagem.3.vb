@@ -83,6 +83,10 @@ Partial Public Class frmListagem
             objAdaptadorF.Fill(dSetEntradaMov, "entradaMov")
 
         Catch ex
+            MsgBox("Sem acesso ao Banco de dados. O sistema retornou -tstEntrada_Click- :" & Chr(13) _
+                   & Chr(10) & ex.Message, MsgBoxStyle.Critical, "ERRO...")
+            dgvPrint.DataSource = Nothing
+            Label4.Text = String.Empty
             Exit Sub
 
         Finally

@@ -172,7 +172,7 @@ Public Class ListagemTests
     End Sub
 
     <Fact>
-    Public Sub Listagem_Entradas_PeriodoInvertido_Recusado()
+    Public Sub Listagem_Entradas_PeriodoInvertidoRecusado_FalhaDoBancoAvisada()
         Dim f As frmListagem = AbrirListagemComDados()
         f.tstEntrada.PerformClick()
         f.txtDiaInicialEntrada.Text = "31/12/2000"
@@ -180,6 +180,15 @@ Public Class ListagemTests
         f.btnListarEntradas.PerformClick()
         Assert.Contains("Período inválido...: Data Final deve ser MAIOR ou IGUAL que a data Inicial.", Mensagens)
         Assert.Equal(10, Convert.ToInt32(LinhasListagem(f)(0)("QuantEntrada")))
+
+        ' A failed query is told and clears the grid instead of leaving the earlier list.
+        Dim conexao As String = myConexaoF.ConnectionString
+        myConexaoF.ConnectionString = conexao.Replace("estoque.fdb", "ausente.fdb")
+        f.txtDiaInicialEntrada.Text = "01/01/2000"
+        f.btnListarEntradas.PerformClick()
+        myConexaoF.ConnectionString = conexao
+        Assert.Contains(Mensagens, Function(m) m.StartsWith("ERRO...: Sem acesso ao Banco de dados. O sistema retornou -tstEntrada_Click-"))
+        Assert.Null(f.dgvPrint.DataSource)
         f.Close()
     End Sub
 
