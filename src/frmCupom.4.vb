@@ -246,6 +246,7 @@ Partial Public Class frmCupom
         txtCliente.Text = "Cliente Preferencial"
 
         decTemp = Nothing
+        DescontoAbatido = False
         dteTemp = DateAndTime.Now
 
         If dSet_CupomInput.Tables.Count > 0 Then dSet_CupomInput.Tables.Clear()
@@ -477,7 +478,7 @@ Partial Public Class frmCupom
         'TABELA DE MOVIMENTO
 
         'Simular o Desconto no Movimento com a Variável DescontoPercentual
-        If DescontoPercentual > 0 Then
+        If DescontoPercentual > 0 And Not DescontoAbatido Then
             Dim curItemDesconto As Decimal
             Dim intRowItens As Integer
             For intRowItens = 0 To dSet_CupomInput.Tables(0).Rows.Count - 1
@@ -505,6 +506,7 @@ Partial Public Class frmCupom
                 dSet_CupomItem.Tables(0).Rows(intRowItens).Item(11) = curItemDesconto
 
             Next intRowItens
+            DescontoAbatido = True
         End If
 
         Dim boolFinalizar As Boolean
@@ -524,6 +526,7 @@ Partial Public Class frmCupom
             Cursor.Current = Cursors.Default : Exit Sub
         End If
         PreencherDsetItem()
+        DescontoAbatido = False
         ' The toolbar is reset only after both database writes succeed.
         tstCancelar.Enabled = False : tstFinalizar.Enabled = False : tstImprimir.Enabled = False
         tstAbrir.Enabled = True : tstNovo.Enabled = True : btnExcluir.Enabled = False : btnSalvar.Enabled = False

@@ -54,6 +54,7 @@ Partial Public Class frmCupom
     Dim hostName As String = String.Empty
     Dim notTotalizar As Boolean
     Dim DescontoPercentual As Double = 0
+    Dim DescontoAbatido As Boolean ' the discount is already in the lines, after a Finalizar that failed
 
     ''' <summary>
     ''' The controls declared above stay Nothing until InitializeComponent creates them, so any code

@@ -115,6 +115,21 @@ Public Class CupomSaidaTests
     End Sub
 
     <Fact>
+    Public Sub Finalizar_DeNovoDepoisDeFalharNoBanco_AbateODescontoUmaVez()
+        Dim c As frmCupom = CupomSaida_Novo()
+        CupomSaida_Item(c, "001", "2")
+        CupomSaida_Item(c, "002", "1")
+        c.txtPercentagem.Text = "10,00"
+        Dim conexao As String = myConexaoF.ConnectionString
+        myConexaoF.ConnectionString = conexao.Replace("estoque.fdb", "ausente.fdb")
+        c.tstFinalizar.PerformClick()
+        myConexaoF.ConnectionString = conexao
+        c.tstFinalizar.PerformClick()
+        Assert.Equal(7.2D, CupomSaida_Numero("SELECT LucroBruto FROM Item WHERE CodItem='001'"))
+        Assert.Equal(16.2D, CupomSaida_Numero("SELECT SUM(LucroBruto) FROM Movimento WHERE OrigemNum=1"))
+    End Sub
+
+    <Fact>
     Public Sub NovoF3_SegundoCupomNaoRepeteOPrimeiroNemSeuDesconto()
         Dim c As frmCupom = CupomSaida_VendaComDesconto()
         c.tstNovo.PerformClick()
