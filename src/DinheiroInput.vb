@@ -12,6 +12,7 @@ Public Class DinheiroInput
 
         Get
 
+            If Me.Text = "" Then Return 0
             Return Integer.Parse(RetiraFormatacao(Me.Text))
 
         End Get
@@ -23,7 +24,8 @@ Public Class DinheiroInput
         Get
 
             ' Parses the shown text with the current culture, so its separators must match the
-            ' ones Format used when writing it.
+            ' ones Format used when writing it. Nothing typed yet reads as zero.
+            If Me.Text = "" Then Return 0
             Return Decimal.Parse(Me.Text)
 
         End Get
