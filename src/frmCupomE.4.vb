@@ -126,11 +126,11 @@ Partial Public Class frmCupomE
         ' zero height.
         For iY = 0 To iX - 1
             'faz a juncao dos campos separando por espaco dime
-            Dim strCodigo As String = ModuloECU.dSet_CupomEntradaUI.Tables(0).Rows(iY).Item(0).ToString
-            Dim strDescricao As String = ModuloECU.dSet_CupomEntradaUI.Tables(0).Rows(iY).Item(1).ToString
-            Dim strQuantidade As String = ModuloECU.dSet_CupomEntradaUI.Tables(0).Rows(iY).Item(2).ToString
+            Dim strCodigo As String = ModuloECU.dSet_CupomEntradaUI.Tables(0).Rows(iY).Item(1).ToString
+            Dim strDescricao As String = ModuloECU.dSet_CupomEntradaUI.Tables(0).Rows(iY).Item(2).ToString
+            Dim strQuantidade As String = ModuloECU.dSet_CupomEntradaUI.Tables(0).Rows(iY).Item(4).ToString
             Dim strValorVenda As String = ModuloECU.dSet_CupomEntradaUI.Tables(0).Rows(iY).Item(3).ToString
-            Dim strValorTotal As String = ModuloECU.dSet_CupomEntradaUI.Tables(0).Rows(iY).Item(4).ToString
+            Dim strValorTotal As String = ModuloECU.dSet_CupomEntradaUI.Tables(0).Rows(iY).Item(5).ToString
 
             ' tratar situacao de valor nulo
             If Trim(strCodigo) = "" Then strCodigo = Space(8)
@@ -138,11 +138,11 @@ Partial Public Class frmCupomE
             If strCodigo.Length > 8 Then strCodigo = strCodigo.Substring(0, 8)
 
             ' Blank values become spaces of the column width so the later columns keep their
-            ' positions. The unit price blank is 3 spaces.
+            ' positions. The quantity blank is 3 spaces.
             If Trim(strDescricao) = "" Then strDescricao = Space(10)
-            If Trim(strQuantidade) = "" Then strQuantidade = Space(7)
+            If Trim(strQuantidade) = "" Then strQuantidade = Space(3)
             If Trim(strValorTotal) = "" Then strValorTotal = Space(8)
-            If Trim(strValorVenda) = "" Then strValorVenda = Space(3)
+            If Trim(strValorVenda) = "" Then strValorVenda = Space(7)
 
             ' tratar os tamanhos das colunas da Data Table para impressao, cabe¡alho
             If strDescricao.Length = 10 Then
@@ -154,20 +154,19 @@ Partial Public Class frmCupomE
                 strDescricao = strDescricao.PadRight(10)
             End If
 
-            If strValorVenda.Length = 3 Then
-            ElseIf strValorVenda.Length > 3 Then
-                ' The unit price keeps its first 3 characters; shorter ones are right-aligned.
-                strValorVenda = strValorVenda.Remove(3, strValorVenda.Length - 3)
+            If strValorVenda.Length = 7 Then
+            ElseIf strValorVenda.Length > 7 Then
+                ' The unit price keeps its rightmost 7 characters; shorter ones are right-aligned.
+                strValorVenda = strValorVenda.Remove(0, strValorVenda.Length - 7)
             Else
-                strValorVenda = strValorVenda.PadLeft(3)
+                strValorVenda = strValorVenda.PadLeft(7)
             End If
 
             ' Trata situacao de casa decimal no valor total - Quantidade
             ' colocacao de separador dime
 
             Dim strQuantidade1 As String = String.Empty
-            ' Every "." is removed before padding. For example, "12.5" becomes "125", then "
-            ' 125".
+            ' Every "." is removed before padding. For example, "12.5" becomes "125".
             For ord As Integer = 0 To strQuantidade.Length - 1
                 Dim cQuant As Char = Convert.ToChar(strQuantidade.Substring(ord, 1))
                 If cQuant = "." Then
@@ -177,13 +176,13 @@ Partial Public Class frmCupomE
             Next
             strQuantidade = strQuantidade1
 
-            If strQuantidade.Length = 7 Then
-            ElseIf strQuantidade.Length > 7 Then
-                ' When the quantity is too long, its rightmost 7 characters are kept, so leading
+            If strQuantidade.Length = 3 Then
+            ElseIf strQuantidade.Length > 3 Then
+                ' When the quantity is too long, its rightmost 3 characters are kept, so leading
                 ' digits are lost.
-                strQuantidade = strQuantidade.Remove(0, strQuantidade.Length - 7)
+                strQuantidade = strQuantidade.Remove(0, strQuantidade.Length - 3)
             Else
-                strQuantidade = strQuantidade.PadLeft(7)
+                strQuantidade = strQuantidade.PadLeft(3)
             End If
 
             Dim strValorTotal1 As String = String.Empty
@@ -204,7 +203,7 @@ Partial Public Class frmCupomE
                 strValorTotal = strValorTotal.PadLeft(8)
             End If
 
-            ' Column widths 8 + 10 + 3 + 7 + 8 add up to the 36-character slip width.
+            ' Column widths 8 + 10 + 7 + 3 + 8 add up to the 36-character slip width.
             strDetalheCupom = strDetalheCupom & strCodigo & strDescricao & strValorVenda _
                 & strQuantidade & strValorTotal & vbNewLine
 
